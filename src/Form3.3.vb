@@ -4,12 +4,12 @@ Partial Public Class Form3
     Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Records whether the form opens maximized.
         form_maximized_state = Me.WindowState = FormWindowState.Maximized
-        FormDimension.Width = Form1.picPreview.Width
-        FormDimension.Height = Form1.picPreview.Height
+        FormDimension.Width = Form6.picPreview.Width
+        FormDimension.Height = Form6.picPreview.Height
 
         PreviewDimension.Width = pnlPreviewForm.Width
         PreviewDimension.Height = pnlPreviewForm.Height
-        ' Ratio of preview panel size to Form1's preview size. For example, a 320-pixel panel
+        ' Ratio of preview panel size to Form6's preview size. For example, a 320-pixel panel
         ' against a 640-pixel picPreview gives ScaleX 0.5.
         ScaleX = PreviewDimension.Width / FormDimension.Width
         ScaleY = PreviewDimension.Height / FormDimension.Height

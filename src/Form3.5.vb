@@ -327,7 +327,7 @@ Partial Public Class Form3
             Dim rsc As gen2Resource = myResources(dataResources.SelectedRows(0).Index)
             ' Files is indexed first by template, using the combo position, and then by the file's
             ' position in lstResourceFiles.
-            Dim file As gen2FileInfo = rsc.Files.Item(cmbFileTemplate.SelectedIndex)(lstResourceFiles.SelectedIndex)
+            Dim file As gen2FileInfo = rsc.Files(cmbFileTemplate.SelectedIndex)(lstResourceFiles.SelectedIndex)
 
             'Select the subpart of the current file
             For i As Integer = 1 To cmbFileSubPart.Items.Count

@@ -15,6 +15,7 @@ Partial Class Form4
     End Sub
 
     'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -495,4 +496,8 @@ Partial Class Form4
     Friend WithEvents txtFolder As TextBox
     Friend WithEvents pBar As ProgressBar
     Friend WithEvents lblImportStatus As Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
 End Class

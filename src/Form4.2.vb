@@ -262,7 +262,7 @@ Public Class Form4
     Private Sub Form4_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
 
         ' This runs on every close, whether or not anything was imported.
-        Form1.Initialization(New Object, New EventArgs)
+        Form6.Initialization(New Object, New EventArgs)
 
     End Sub
 
@@ -324,7 +324,7 @@ Public Class Form4
 
         Dim oi As New Collection
 
-        For Each str In subdirectories
+        For Each str As String In subdirectories
             Dim s As String = txtFolder.Text & "\" & str
             ' Missing gender subfolders are skipped silently.
             If IO.Directory.Exists(s) Then

@@ -259,13 +259,13 @@ Partial Public Class Form7
         ' Files and columns are removed before the template itself, while global_index still
         ' addresses its column.
         For i As Integer = 1 To myResources.Count
-            For j As Integer = 1 To myResources.Item(i - 1).Files.Item(global_index).Count
+            For j As Integer = 1 To myResources.Item(i - 1).Files(global_index).Count
                 ' Example: category "Face", name "Eyes", file "01" gives
                 ' Resources\Face_Eyes_01.png, plus Resources\Face_Eyes_01_c.png when it has a mask
                 ' file.
-                Dim filename As String = My.Application.Info.DirectoryPath & "\Resources\" & myResources.Item(i - 1).Category & "_" & myResources.Item(i - 1).Name & "_" & myResources.Item(i - 1).Files.Item(global_index).Item(j - 1).Name
+                Dim filename As String = My.Application.Info.DirectoryPath & "\Resources\" & myResources.Item(i - 1).Category & "_" & myResources.Item(i - 1).Name & "_" & myResources.Item(i - 1).Files(global_index).Item(j - 1).Name
                 SafeDeleteFile(filename & ".png")
-                If myResources.Item(i - 1).Files.Item(global_index).Item(j - 1).hasMaskFile Then
+                If myResources.Item(i - 1).Files(global_index).Item(j - 1).hasMaskFile Then
                     SafeDeleteFile(filename & "_c.png")
                 End If
             Next

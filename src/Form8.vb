@@ -8,7 +8,7 @@ Public Class Form8
     Dim filename As String = ""
     Dim pic_coord As Point
 
-    Public Sub GetTemplate(tpl As gen2Template)
+    Friend Sub GetTemplate(tpl As gen2Template)
         template = tpl
     End Sub
 

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Form1
+Partial Class Form6
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -361,7 +361,7 @@ Partial Class Form1
         Me.picPreview.TabIndex = 8
         Me.picPreview.TabStop = False
         '
-        'Form1
+        'Form6
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -372,7 +372,7 @@ Partial Class Form1
         Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.Label1)
         Me.MinimumSize = New System.Drawing.Size(640, 480)
-        Me.Name = "Form1"
+        Me.Name = "Form6"
         Me.Text = "RPG Maker MV Extended Generator"
         Me.grpGenerator.ResumeLayout(False)
         Me.pnlPreview.ResumeLayout(False)

@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports System.Net
 Imports System.IO
 
-Public Class Form1
+Public Class Form6
 
     Const LVM_FIRST = &H1000
     ''' <summary>
@@ -44,7 +44,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ReloadUI()
+    Public Sub ReloadUI()
 
         If Not isLoaded Then
             grpGenerator.Visible = False
@@ -97,6 +97,14 @@ Public Class Form1
 
         lstGradients.EndUpdate()
 
+    End Sub
+
+    ''' <summary>
+    ''' Refills the gradient list from myColors and redraws, after the gradients changed.
+    ''' </summary>
+    Public Sub GradientUpdate()
+        LoadMaskColors()
+        GeneratePicture()
     End Sub
 
     Private Sub lstCategory_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstCategory.SelectedIndexChanged
@@ -318,7 +326,7 @@ Public Class Form1
                         ' FileID 0 means no element is chosen for that part.
                         If currCharEle.Resource.Part = currPart And currCharEle.FileID > 0 Then
 
-                            Dim locList As List(Of gen2FileInfo) = currCharEle.Resource.Files.Item(i)
+                            Dim locList As List(Of gen2FileInfo) = currCharEle.Resource.Files(i)
                             ' Entries are walked from last to first, so an earlier entry with the
                             ' same sub-part ends up on top.
                             For j = locList.Count To 1 Step -1
