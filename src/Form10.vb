@@ -368,7 +368,7 @@ Public Class Form10
                         ' so nothing looks for it.
                         If IsInsideFolder(ress_folder, f) Then
                             If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                            the_ress.Icon.Save(f)
+                            SaveImageToStream(the_ress.Icon, f)
                         Else
                             new_ress.hasIcon = False
                         End If
@@ -412,13 +412,13 @@ Public Class Form10
                             If the_ress.Pics(a - 1)(b - 1) IsNot Nothing Then
                                 Dim f As String = pic_path
                                 If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                                the_ress.Pics(a - 1)(b - 1).Save(f)
+                                SaveImageToStream(the_ress.Pics(a - 1)(b - 1), f)
                             End If
 
                             If the_ress.MaskPics(a - 1)(b - 1) IsNot Nothing Then
                                 Dim f As String = mask_path
                                 If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                                the_ress.MaskPics(a - 1)(b - 1).Save(f)
+                                SaveImageToStream(the_ress.MaskPics(a - 1)(b - 1), f)
                             End If
 
                             new_ress.Files(template_list(a - 1)).Add(r2)
@@ -703,7 +703,7 @@ Public Class Form10
 
                                         'Mask file
                                         f_name = cur_ress.Category & "_" & cur_ress.Name & "_" & info.Template & "_" & info.SubPart
-                                        Dim maskcolor_id As List(Of Integer) = GetMaskColorList(Image.FromFile(f))
+                                        Dim maskcolor_id As List(Of Integer) = GetMaskColorList(GetImageFromStream(f))
                                         For Each mask_color In maskcolor_id
                                             If Not cur_ress.MaskColors.Contains(mask_color) Then cur_ress.MaskColors.Add(mask_color)
                                         Next
@@ -1583,7 +1583,7 @@ Public Class Form10
 
         'Save pictures
         For a = 0 To new_files_path.Count - 1
-            new_files_bmp(a).Save(My.Application.Info.DirectoryPath & "\Resources_mv\" & new_files_path(a))
+            SaveImageToStream(new_files_bmp(a), My.Application.Info.DirectoryPath & "\Resources_mv\" & new_files_path(a))
         Next
 
         'Save and update UI

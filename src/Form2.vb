@@ -68,7 +68,7 @@ Public Class Form2
 
     Private Sub btnBeginImport_Click(sender As Object, e As EventArgs) Handles btnBeginImport.Click
         'Importation procedure
-        Dim rpgGenPath As String = My.Application.Info.DirectoryPath + "\Resources_mv\"
+        Dim rpgGenPath As String = ResourcesPath()
         Dim templateFolderPath As String = txtPageDefaultMVPath.Text
         If Microsoft.VisualBasic.Right(templateFolderPath, 1) <> "\" Then
             templateFolderPath += "\"
@@ -203,7 +203,7 @@ Public Class Form2
                                         ' entry. No file info is recorded for them.
                                         If test2(3) = "c" Then
                                             newfilename = mynewResources.Category + "_" + mynewResources.Name + "_" + myfileInfo.Template + "_" + myfileInfo.SubPart
-                                            Dim maskColors As List(Of Integer) = GetMaskColorList(Image.FromFile(f))
+                                            Dim maskColors As List(Of Integer) = GetMaskColorList(GetImageFromStream(f))
                                             For Each mask In maskColors
                                                 If Not mynewResources.MaskColors.Contains(mask) Then
                                                     mynewResources.MaskColors.Add(mask)
@@ -258,7 +258,7 @@ Public Class Form2
         pBarPageDefaultMV.Visible = False
         lblPageDefaultMVImportStatus.Text = "Importation completed."
         ' Saves first, so that Form6 reloads the new catalogue.
-        SaveGeneratorMVData()
+        If generatorMode = gen2Mode.MV Then SaveGeneratorMVData() Else SaveGeneratorData()
         Form6.Initialization(Me, New EventArgs())
         Me.Close()
 

@@ -470,7 +470,7 @@ Partial Public Class Form3
             ' The image goes to temp.png before any delete, because the old and new names are
             ' equal when the subpart is unchanged, and the delete on the new name would otherwise
             ' remove the only copy.
-            picFile.Image.Save(My.Application.Info.DirectoryPath & "\Resources\" & "temp.png")
+            SaveImageToStream(picFile.Image, My.Application.Info.DirectoryPath & "\Resources\" & "temp.png")
         End If
         GC.Collect()
         If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & ".png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & ".png")
@@ -479,7 +479,7 @@ Partial Public Class Form3
         If myTemp.Coloring = gen2TemplateColoring.Mask Then
             If Not picMaskFile.Image Is Nothing Then
                 myFile.hasMaskFile = True
-                picMaskFile.Image.Save(My.Application.Info.DirectoryPath & "\Resources\" & "temp.png")
+                SaveImageToStream(picMaskFile.Image, My.Application.Info.DirectoryPath & "\Resources\" & "temp.png")
                 GC.Collect()
                 If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png") Then File.Delete(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png")
                 If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")

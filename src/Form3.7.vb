@@ -65,7 +65,7 @@ Partial Public Class Form3
             ' The icon file is named category_name_icon.png.
             Dim tIcon As String = tResource.Category & "_" & tResource.Name & "_icon.png"
             If picIcon.Image IsNot Nothing Then
-                picIcon.Image.Save(My.Application.Info.DirectoryPath & "\Resources\" & tIcon)
+                SaveImageToStream(picIcon.Image, My.Application.Info.DirectoryPath & "\Resources\" & tIcon)
                 tResource.hasIcon = True
             Else
                 tResource.hasIcon = False

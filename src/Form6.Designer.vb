@@ -45,6 +45,10 @@ Partial Class Form6
         Me.AssetsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuImportResources = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuManageAssets = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuColors = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuMode = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuModeMV = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuModeAdvanced = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
@@ -255,7 +259,7 @@ Partial Class Form6
         '
         'AssetsToolStripMenuItem
         '
-        Me.AssetsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuImportResources, Me.mnuManageAssets, Me.ToolStripMenuItem5, Me.mnuImportMV})
+        Me.AssetsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuImportResources, Me.mnuManageAssets, Me.mnuColors, Me.ToolStripMenuItem5, Me.mnuImportMV})
         Me.AssetsToolStripMenuItem.Name = "AssetsToolStripMenuItem"
         Me.AssetsToolStripMenuItem.Size = New System.Drawing.Size(52, 20)
         Me.AssetsToolStripMenuItem.Text = "&Assets"
@@ -273,6 +277,32 @@ Partial Class Form6
         Me.mnuManageAssets.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.M), System.Windows.Forms.Keys)
         Me.mnuManageAssets.Size = New System.Drawing.Size(256, 22)
         Me.mnuManageAssets.Text = "Manage assets..."
+        '
+        'mnuColors
+        '
+        Me.mnuColors.Name = "mnuColors"
+        Me.mnuColors.Size = New System.Drawing.Size(256, 22)
+        Me.mnuColors.Text = "Colors..."
+        '
+        'mnuMode
+        '
+        Me.mnuMode.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuModeMV, Me.mnuModeAdvanced})
+        Me.mnuMode.Name = "mnuMode"
+        Me.mnuMode.Size = New System.Drawing.Size(50, 20)
+        Me.mnuMode.Text = "&Mode"
+        '
+        'mnuModeMV
+        '
+        Me.mnuModeMV.Checked = True
+        Me.mnuModeMV.Name = "mnuModeMV"
+        Me.mnuModeMV.Size = New System.Drawing.Size(256, 22)
+        Me.mnuModeMV.Text = "&MV generator"
+        '
+        'mnuModeAdvanced
+        '
+        Me.mnuModeAdvanced.Name = "mnuModeAdvanced"
+        Me.mnuModeAdvanced.Size = New System.Drawing.Size(256, 22)
+        Me.mnuModeAdvanced.Text = "&Advanced generator"
         '
         'ToolStripMenuItem5
         '
@@ -333,7 +363,7 @@ Partial Class Form6
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.AssetsToolStripMenuItem, Me.ToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.AssetsToolStripMenuItem, Me.mnuMode, Me.ToolStripMenuItem1})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(944, 24)
@@ -422,5 +452,9 @@ Partial Class Form6
     Friend WithEvents mnuCHeckUpdates As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuManageAssets As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuColors As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuModeMV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuModeAdvanced As System.Windows.Forms.ToolStripMenuItem
 
 End Class

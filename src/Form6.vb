@@ -14,7 +14,6 @@ Public Class Form6
 
     Dim MyPath As String = My.Application.Info.DirectoryPath & "\"
     Dim DataPath As String = My.Application.Info.DirectoryPath & "\Resources\data.dat"
-    Dim ResourcesPath As String = MyPath & "Resources\"
 
     'A list of items to draw in CHC mode
     Dim locResources As List(Of gen2Resource)
@@ -33,21 +32,30 @@ Public Class Form6
         'Set spacing between each of the items
         SetSpacing(70, 70)
 
-        ' The Resources folder is created only when absent, and an existing folder without
-        ' none.png is left as it is.
-        If Not Directory.Exists(ResourcesPath) Then
-            InitializeSoftware()
-        End If
+        ' Creates the current mode's folder and its none.png, then loads that mode's data.
+        Module1.InitializeSoftware()
+        LoadAssets()
 
         ''Then, we create a new character
         NewCharacter()
 
     End Sub
 
+    ''' <summary>
+    ''' Loads the current mode's data and shows it; the generator shows once there are resources.
+    ''' </summary>
+    Public Sub LoadAssets()
+        LoadGeneratorData()
+        isLoaded = myResources.Count > 0
+        ReloadUI()
+    End Sub
+
     Public Sub ReloadUI()
 
         If Not isLoaded Then
             grpGenerator.Visible = False
+            lstCategory.Items.Clear()
+            lstParts.Items.Clear()
             Exit Sub
         End If
 
@@ -334,19 +342,19 @@ Public Class Form6
                                     ' Image files are named "<Category>_<Resource>_<File>.png",
                                     ' and the mask variant adds "_c".
                                     Dim locFileName = currCat.Name & "_" & currCharEle.Resource.Name & "_" & locList.Item(j - 1).Name & ".png"
-                                    Dim locImage As Image = GetImageFromStream(MyPath & "\Resources\" & locFileName)
+                                    Dim locImage As Image = GetImageFromStream(ResourcesPath & locFileName)
                                     If locImage IsNot Nothing Then
                                         'Locaimage correspond à la couleur de fond
                                         If locList.Item(j - 1).hasMaskFile Then
                                             ' The same "_c.png" mask file is used for every color
                                             ' slot. Each pass tints only the pixels whose mask
-                                            ' color is that slot's myMasks entry, using the
+                                            ' color is that slot's myMasksColors entry, using the
                                             ' gradient chosen in that slot.
                                             For ColorID = 1 To currCharEle.Resource.MaskColors.Count
                                                 Dim locMaskedFileName = currCat.Name & "_" & currCharEle.Resource.Name & "_" & locList.Item(j - 1).Name & "_c.png"
-                                                Dim locMaskImage As Image = GetImageFromStream(MyPath & "\Resources\" & locMaskedFileName)
+                                                Dim locMaskImage As Image = GetImageFromStream(ResourcesPath & locMaskedFileName)
                                                 If locMaskImage IsNot Nothing Then
-                                                    locImage = TintMaskedBitmap(New Bitmap(locImage), New Bitmap(locMaskImage), currCharEle.Colors(ColorID - 1), myMasks.Item(currCharEle.Resource.MaskColors.Item(ColorID - 1)))
+                                                    locImage = Module1.TintMaskedBitmap(New Bitmap(locImage), New Bitmap(locMaskImage), currCharEle.Colors(ColorID - 1), myMasksColors.Item(currCharEle.Resource.MaskColors.Item(ColorID - 1)).RGB)
                                                 End If
                                             Next
                                         Else
@@ -361,7 +369,7 @@ Public Class Form6
                                                         FinalColor = currCharEle.Colors.Item(ColorID - 1)
                                                     End If
                                                 Next
-                                                locImage = TintBitmap(New Bitmap(locImage), FinalColor)
+                                                locImage = Module1.TintBitmap(New Bitmap(locImage), FinalColor)
                                             End If
                                         End If
 
@@ -606,7 +614,22 @@ Public Class Form6
     End Sub
 
     Private Sub mnuManageAssets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManageAssets.Click
-        Form3.ShowDialog(Me)
+        If generatorMode = gen2Mode.MV Then Form10.ShowDialog(Me) Else Form3.ShowDialog(Me)
+        LoadAssets()
+    End Sub
+
+    Private Sub mnuColors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuColors.Click
+        Form9.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Switches between the MV and the Advanced generator, then loads that mode's data.
+    ''' </summary>
+    Private Sub mnuMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuModeMV.Click, mnuModeAdvanced.Click
+        generatorMode = If(sender Is mnuModeAdvanced, gen2Mode.Advanced, gen2Mode.MV)
+        mnuModeMV.Checked = (generatorMode = gen2Mode.MV)
+        mnuModeAdvanced.Checked = (generatorMode = gen2Mode.Advanced)
+        Initialization(sender, e)
     End Sub
 
     Private Sub lstColors_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstColors.SelectedIndexChanged
@@ -617,7 +640,7 @@ Public Class Form6
         Dim ColorID As Integer
         ColorID = chara_data(lstParts.SelectedIndex).Colors.Item(lstColors.SelectedIndex)
 
-        If ColorID < lstGradients.Items.Count - 1 Then
+        If ColorID < lstGradients.Items.Count Then
             lstGradients.Items(ColorID).Selected = True
             lstGradients.EnsureVisible(ColorID)
         Else
@@ -683,7 +706,7 @@ Public Class Form6
 
                 Dim iterations As Integer = Int(tmpImg.Height / 4)
 
-                Dim fs As FileStream = New FileStream(My.Application.Info.DirectoryPath & "\Resources\gradients.png", FileMode.Open)
+                Dim fs As FileStream = New FileStream(ResourcesPath & "gradients.png", FileMode.Open)
                 Dim tmpImg2 As Image = Image.FromStream(fs)
                 fs.Close()
 
@@ -699,7 +722,7 @@ Public Class Form6
                 Next
 
                 finalDrawing.Dispose()
-                finalBmp.Save(My.Application.Info.DirectoryPath & "\Resources\gradients.png", System.Drawing.Imaging.ImageFormat.Png)
+                SaveImageToStream(finalBmp, ResourcesPath & "gradients.png")
                 Versioning_Data.LoadGeneratorData()
                 LoadMaskColors()
             End If
@@ -731,7 +754,7 @@ Public Class Form6
                 Next
 
                 'Retirer du fichier d'images.
-                Dim fs As FileStream = New FileStream(My.Application.Info.DirectoryPath & "\Resources\gradients.png", FileMode.Open)
+                Dim fs As FileStream = New FileStream(ResourcesPath & "gradients.png", FileMode.Open)
                 Dim tmpImg2 As Image = Image.FromStream(fs)
                 fs.Close()
                 ' Gradient k occupies rows 4(k - 1) to 4k - 1. With five gradients, removing 2
@@ -744,7 +767,7 @@ Public Class Form6
                 End If
                 finalDrawing.DrawImage(tmpImg2, New Rectangle(0, 4 * (currColorID - 1), 256, 4 * (myColors.Count - currColorID)), New Rectangle(0, 4 * currColorID, 256, 4 * (myColors.Count - currColorID)), GraphicsUnit.Pixel)
                 finalDrawing.Dispose()
-                finalBmp.Save(My.Application.Info.DirectoryPath & "\Resources\gradients.png", System.Drawing.Imaging.ImageFormat.Png)
+                SaveImageToStream(finalBmp, ResourcesPath & "gradients.png")
                 Versioning_Data.LoadGeneratorData()
                 LoadMaskColors()
 
@@ -878,7 +901,8 @@ Public Class Form6
     End Sub
 
     Private Sub mnuImportResources_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportResources.Click
-        Form4.ShowDialog(Me)
+        If generatorMode = gen2Mode.MV Then Form10.ShowDialog(Me) Else Form4.ShowDialog(Me)
+        LoadAssets()
     End Sub
 
     Private Sub mnuCHeckUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCHeckUpdates.Click

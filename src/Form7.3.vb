@@ -37,9 +37,9 @@ Partial Public Class Form7
             permission = (MessageBox.Show("If you close the window now, you will lose your changes. Proceed ?", "Discard all changes ?", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes)
         End If
         If permission = True Then
-            ' Form6 shows its second panel only when at least one resource exists after this
+            ' Form6 shows its generator area only when at least one resource exists after this
             ' window closes.
-            Form6.SplitContainer1.Panel2.Visible = (myResources.Count > 0)
+            Form6.grpGenerator.Visible = (myResources.Count > 0)
             ' Copied files are deleted only when closing from a phase that needed confirmation; in
             ' the listed phases they are kept.
             If permitted_phases.Contains(phase) = False Then

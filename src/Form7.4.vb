@@ -175,7 +175,7 @@ Partial Public Class Form7
                     g.DrawImage(myColors.Item(n - 1), New Rectangle(0, (n - 1) * 4, 256, 4), New Rectangle(0, 0, 256, 4), GraphicsUnit.Pixel)
                 Next
                 g.Dispose()
-                palette_image.Save(My.Application.Info.DirectoryPath & "\Resources\gradients.png", System.Drawing.Imaging.ImageFormat.Png)
+                SaveImageToStream(palette_image, My.Application.Info.DirectoryPath & "\Resources\gradients.png")
                 SaveAllChanges()
 
             Case 300 'Edit Categories
@@ -368,7 +368,7 @@ Partial Public Class Form7
                     NextTemplatePage()
                 Else
                     For n1 As Integer = 1 To manual_src_pics.Count
-                        manual_src_pics(n1 - 1).Save(My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n1 - 1))
+                        SaveImageToStream(manual_src_pics(n1 - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n1 - 1))
                     Next
                     myResources.Add(new_manual_ressource)
 
@@ -386,7 +386,7 @@ Partial Public Class Form7
                     Form6.NewCharacter()
                 End If
                 For n As Integer = 1 To manual_src_pics.Count
-                    manual_src_pics(n - 1).Save(My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n - 1))
+                    SaveImageToStream(manual_src_pics(n - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n - 1))
                 Next
                 SaveAllChanges()
 

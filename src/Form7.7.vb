@@ -493,7 +493,7 @@ Partial Public Class Form7
                     If IsInResourcesFolder(basepath) Then
                         ' Any existing file is deleted first so the imported image replaces it.
                         If IO.File.Exists(basepath) Then IO.File.Delete(basepath)
-                        buffer.Icon.Save(basepath)
+                        SaveImageToStream(buffer.Icon, basepath)
                         ' Records every file this import writes.
                         new_copied_files.Add(basepath)
                     End If
@@ -531,7 +531,7 @@ Partial Public Class Form7
                                 Dim basepath As String = My.Application.Info.DirectoryPath & "\Resources\" & catname & "_" & resourcename & "_" & fileinfo.Name + ".png"
                                 If IsInResourcesFolder(basepath) Then
                                     If IO.File.Exists(basepath) Then IO.File.Delete(basepath)
-                                    buffer.Pics(i - 1)(z - 1).Save(basepath)
+                                    SaveImageToStream(buffer.Pics(i - 1)(z - 1), basepath)
                                     new_copied_files.Add(basepath)
                                 End If
                             End If
@@ -541,7 +541,7 @@ Partial Public Class Form7
                                 Dim basepath As String = My.Application.Info.DirectoryPath & "\Resources\" & catname & "_" & resourcename & "_" & fileinfo.Name + "_c.png"
                                 If IsInResourcesFolder(basepath) Then
                                     If IO.File.Exists(basepath) Then IO.File.Delete(basepath)
-                                    buffer.MaskPics(i - 1)(z - 1).Save(basepath)
+                                    SaveImageToStream(buffer.MaskPics(i - 1)(z - 1), basepath)
                                     new_copied_files.Add(basepath)
                                 End If
                             End If

@@ -212,7 +212,7 @@ Partial Public Class Form7
                                         ' Cas du mask color
                                         destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart
                                         '*        Recuperer toutes les couleurs de masque de la picture
-                                        Dim tempList = GetMaskColorList(System.Drawing.Image.FromFile(tempfile))
+                                        Dim tempList = GetMaskColorList(GetImageFromStream(tempfile))
                                         For Each color In tempList
                                             If Not res.MaskColors.Contains(color) Then
                                                 res.MaskColors.Add(color)

@@ -13,8 +13,8 @@ Public Class Form9
         Next
         temp_graphics.Dispose()
 
-        ' Overwrites gradients.png in the Resources_mv folder under the application directory.
-        outputbitmap.Save(My.Application.Info.DirectoryPath & "\Resources_mv\gradients.png", System.Drawing.Imaging.ImageFormat.Png)
+        ' Overwrites gradients.png in the current mode's folder.
+        SaveImageToStream(outputbitmap, ResourcesPath() & "gradients.png")
 
         Form6.GradientUpdate()
         Me.Close()

@@ -9,6 +9,15 @@ Module Module1
     Public generatorMode As gen2Mode = gen2Mode.MV
     Public myVersion As String = "0.09"
 
+    ''' <summary>
+    ''' The current mode's folder, ending with a backslash: Resources_mv\ in MV mode, Resources\
+    ''' in Advanced mode.
+    ''' </summary>
+    Public Function ResourcesPath() As String
+        If generatorMode = gen2Mode.MV Then Return MyPath & "Resources_mv\"
+        Return MyPath & "Resources\"
+    End Function
+
     Public Enum gen2Mode
         Advanced = 1
         Physics = 2
@@ -32,7 +41,7 @@ Module Module1
 
                 gra.Dispose()
 
-                bmp.Save(My.Application.Info.DirectoryPath & "\Resources\none.png", System.Drawing.Imaging.ImageFormat.Png)
+                SaveImageToStream(bmp, My.Application.Info.DirectoryPath & "\Resources\none.png")
             Case gen2Mode.MV
                 Directory.CreateDirectory(MyPath & "Resources_mv")
                 Dim bmp As Image = New Bitmap(64, 64)
@@ -43,7 +52,7 @@ Module Module1
 
                 gra.Dispose()
 
-                bmp.Save(My.Application.Info.DirectoryPath & "\Resources_mv\none.png", System.Drawing.Imaging.ImageFormat.Png)
+                SaveImageToStream(bmp, My.Application.Info.DirectoryPath & "\Resources_mv\none.png")
         End Select
 
     End Sub
@@ -689,6 +698,16 @@ Module Module1
             Return Nothing
         End If
     End Function
+
+    ''' <summary>
+    ''' Saves a picture as PNG through a FileStream, so that a path built with "\" reaches its
+    ''' file under Mono as GetImageFromStream's does.
+    ''' </summary>
+    Public Sub SaveImageToStream(ByVal pic As Image, ByVal path As String)
+        Using file As New FileStream(path, FileMode.Create)
+            pic.Save(file, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+    End Sub
 
     ''' <summary>
     ''' This counts distinct pixel colours, compared by full ARGB, excluding opaque white. Each

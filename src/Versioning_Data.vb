@@ -46,7 +46,7 @@ Module Versioning_Data
         myTemplates = New List(Of gen2Template)
         myCategories = New List(Of gen2Category)
         myParts = New List(Of gen2Part)
-        myMasks = New List(Of Color)
+        myMasksColors = New List(Of gen3Mask)
         myResources = New List(Of gen2Resource)
 
         mySubParts = New Collection

@@ -8,10 +8,11 @@ Public Class StartTests
                    FreshFolder()
                    Dim w = MainWindow()
                    w.Show()
-                   Application.DoEvents()
                    Assert.True(w.Visible)
                    Assert.False(w.grpGenerator.Visible)
                    Assert.Contains("No resources have been imported", w.Label1.Text)
+                   Assert.True(File.Exists(Path.Combine(MyPath, "Resources_mv", "none.png")))
+                   Assert.Equal(64, GetImageFromStream(MyPath & "Resources_mv\none.png").Width)
                End Sub)
     End Sub
 

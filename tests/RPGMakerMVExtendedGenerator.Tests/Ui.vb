@@ -10,6 +10,8 @@ Imports RPG_Maker_MV_Extended_Generator
 Friend Module Ui
 
     Private answers As New Queue(Of Object)
+    Private answered As New HashSet(Of Form)
+    Private unexpected As New List(Of String)
     ''' <summary>Title and text of each message box shown, in order.</summary>
     Friend Messages As New List(Of String)
 
@@ -41,21 +43,30 @@ Friend Module Ui
                                 End Try
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
         t.Start()
-        t.Join()
+        Assert.True(t.Join(TimeSpan.FromMinutes(2)), "The test's window did not answer within two minutes")
         Dim left = answers.Count
+        Dim surprises = String.Join("; ", unexpected)
         answers.Clear()
+        answered.Clear()
+        unexpected.Clear()
         If failure IsNot Nothing Then Throw New Exception("Test body failed", failure)
         Assert.True(left = 0, left & " queued dialog answers were not used")
+        Assert.True(surprises = "", "Dialogs nobody expected: " & surprises)
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).ToArray()
-            If Not f.Modal OrElse Not f.Visible Then Continue For
-            If TypeOf f Is Form AndAlso f.GetType().Name = "MessageBoxForm" Then
+            If Not f.Modal OrElse Not f.Visible OrElse answered.Contains(f) Then Continue For
+            answered.Add(f)
+            ' A dialog shown again (ShowDialog reuses a closed form) is a new question.
+            AddHandler f.FormClosed, Sub(closed, args) answered.Remove(CType(closed, Form))
+            If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
             End If
             If answers.Count = 0 Then
+                unexpected.Add(f.Text)
                 f.DialogResult = DialogResult.Cancel
                 Continue For
             End If
