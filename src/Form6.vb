@@ -836,29 +836,23 @@ Public Class Form6
     End Sub
 
     ''' <summary>
-    ''' The Tag holds the template name and area stored by picPreview_MouseDown.
+    ''' The Tag holds the template name and area stored by picPreview_MouseDown. The picked
+    ''' template's picture goes to Form8, which places it in a cell of a sprite sheet and saves it.
     ''' </summary>
     Private Sub mnuContextExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContextExport.Click
         'L'export est en cours...
         Dim currExport As gen2PictureExport = CType(mnuContextExport.Tag, gen2PictureExport)
 
-        Dim saveDialog As New SaveFileDialog
-        saveDialog.CheckPathExists = True
-        saveDialog.Filter = "Portable Network Graphics Pictures (*.png)|*.png"
-        saveDialog.OverwritePrompt = True
-        saveDialog.ShowHelp = False
-        saveDialog.Title = "Exporting " & currExport.Template & "..."
+        Dim locExportImage As Image = New Bitmap(currExport.PicArea.Width, currExport.PicArea.Height)
+        Dim locExportGraphics As Graphics = Graphics.FromImage(locExportImage)
+        ' The area is copied at 1:1 from the composed preview.
+        locExportGraphics.DrawImage(picPreview.Image, New Rectangle(0, 0, currExport.PicArea.Width, currExport.PicArea.Height), currExport.PicArea, GraphicsUnit.Pixel)
+        locExportGraphics.Dispose()
 
-        'Boîte de sauvegarde
-        If saveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            'Si OK, enregistrer la sous-partie sous forme de PNG
-            Dim locExportImage As Image = New Bitmap(currExport.PicArea.Width, currExport.PicArea.Height)
-            Dim locExportGraphics As Graphics = Graphics.FromImage(locExportImage)
-            ' The area is copied at 1:1 from the composed preview.
-            locExportGraphics.DrawImage(picPreview.Image, New Rectangle(0, 0, currExport.PicArea.Width, currExport.PicArea.Height), currExport.PicArea, GraphicsUnit.Pixel)
-            locExportGraphics.Dispose()
-            locExportImage.Save(saveDialog.FileName, Imaging.ImageFormat.Png)
-        End If
+        Form8.GetTemplate(myTemplates.Find(Function(t) t.Name = currExport.Template))
+        Form8.GetImage(locExportImage)
+        Form8.Reload()
+        Form8.ShowDialog(Me)
 
     End Sub
 
@@ -872,7 +866,22 @@ Public Class Form6
 
         'Boîte de sauvegarde
         If saveDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-
+            ' One element per chosen part: its category, its myParts index, its 0-based position
+            ' among the category's and part's resources (FileID - 1), its colours and no shift.
+            Dim elements As New List(Of gen3CharacterElement)
+            For p As Integer = 0 To chara_data.Count - 1
+                If chara_data(p).FileID > 0 Then
+                    Dim element As gen3CharacterElement
+                    element.Category = lstCategory.SelectedIndex
+                    element.Part = myCategories(lstCategory.SelectedIndex).Parts(p)
+                    element.Index = chara_data(p).FileID - 1
+                    element.Colors = chara_data(p).Colors
+                    element.TemplateShift = myTemplates.Select(Function(t) New Point(0, 0)).ToList()
+                    element.Resource = chara_data(p).Resource
+                    elements.Add(element)
+                End If
+            Next
+            Versioning_RXGC.SaveCharacterData(saveDialog.FileName, elements)
         End If
     End Sub
 
@@ -890,8 +899,24 @@ Public Class Form6
 
         ' Affichage du dialogue
         If openDialog.ShowDialog() = DialogResult.OK Then
-            ' Chargement des données de personnage
-            Versioning_RXGC.LoadCharacterData(openDialog.FileName)
+            ' Chargement des données de personnage. Nothing (an unknown category, after the
+            ' loader's message) or no element leaves the current character as it is.
+            Dim elements As List(Of gen3CharacterElement) = Versioning_RXGC.LoadCharacterData(openDialog.FileName)
+            If elements IsNot Nothing AndAlso elements.Count > 0 Then
+                lstCategory.SelectedIndex = elements(0).Category
+                NewCharacter()
+                For Each element In elements
+                    Dim p As Integer = myCategories(element.Category).Parts.IndexOf(element.Part)
+                    ' An element whose resource no longer exists stays at none.
+                    If element.Resource.Name IsNot Nothing Then
+                        chara_data(p).Resource = element.Resource
+                        chara_data(p).FileID = element.Index + 1
+                        chara_data(p).Colors = element.Colors
+                    End If
+                Next
+                ' Shows the current part's element and colours again.
+                lstParts_SelectedIndexChanged(lstParts, e)
+            End If
             GeneratePicture()
         End If
     End Sub
@@ -922,7 +947,7 @@ Public Class Form6
     End Sub
 
     Private Function IsUpdateSiteAvailable() As Boolean
-        Dim url As String = "http://updates.example/mvg/mvg_ver.txt"
+        Dim url As String = My.Settings.UpdateUrl
 
         ' The file is requested twice, once here to test reachability and once in GetServerVersion
         ' to read it.
@@ -943,7 +968,7 @@ Public Class Form6
     Private Function GetServerVersion() As String
         'Returns the current distribution version as provided by the server
 
-        Dim url As String = "http://updates.example/mvg/mvg_ver.txt"
+        Dim url As String = My.Settings.UpdateUrl
 
         Dim locReq As WebRequest = WebRequest.Create(url)
         locReq.Proxy = WebRequest.GetSystemWebProxy

@@ -91,7 +91,7 @@ Module Versioning_RXGC
                         '/New Version
 
                         charelem.Resource = locResources(resource_index - 1)
-                        charelem.Index = resource_index
+                        charelem.Index = resource_index - 1
                         charelem.Colors = New List(Of Integer)
                         Dim lim As Integer = Val(reader.ReadLine)
                         'Add Colors

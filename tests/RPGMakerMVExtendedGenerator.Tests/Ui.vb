@@ -63,7 +63,7 @@ Friend Module Ui
             ' A dialog shown again (ShowDialog reuses a closed form) is a new question.
             AddHandler f.FormClosed, Sub(closed, args) answered.Remove(CType(closed, Form))
             If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                Messages.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
             End If
             If answers.Count = 0 Then
                 unexpected.Add(f.Text)
@@ -71,6 +71,14 @@ Friend Module Ui
                 Continue For
             End If
             Dim a = answers.Dequeue()
+            ' Answered from the message loop, not from inside the timer's tick: a dialog that the
+            ' answer opens in turn then gets its own ticks.
+            f.BeginInvoke(New Action(Sub() Reply(f, a)))
+        Next
+    End Sub
+
+    Private Sub Reply(f As Form, a As Object)
+        Try
             If TypeOf a Is String Then
                 Dim name = f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                 name.Text = CStr(a)
@@ -80,7 +88,10 @@ Friend Module Ui
             Else
                 CType(a, Action(Of Form))(f)
             End If
-        Next
+        Catch ex As Exception
+            unexpected.Add(f.Text & " failed: " & ex.ToString())
+            f.DialogResult = DialogResult.Cancel
+        End Try
     End Sub
 
     ''' <summary>
