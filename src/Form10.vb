@@ -338,8 +338,8 @@ Public Class Form10
 
                         If Not already_exists Then
                             myMasksColors.Add(mask_color)
-                            new_ress.MaskColors.Add(myMasks.Count - 1)
-                            mask_list.Add(myMasks.Count - 1, the_ress.MaskColorsID(i).ToString)
+                            new_ress.MaskColors.Add(myMasksColors.Count - 1)
+                            mask_list.Add(myMasksColors.Count - 1, the_ress.MaskColorsID(i).ToString)
                         End If
 
                         i += 1
