@@ -191,13 +191,13 @@ Public Class Form9
 
         Dim new_gradient = New System.Drawing.Bitmap(256, 4)
         Dim new_gradient_filler = System.Drawing.Graphics.FromImage(new_gradient)
-        For int1 = 1 To 256
+        For int1 = 0 To 255
             If int1 < 128 Then
                 hsl1.Lightness = slope1 * int1 + 1
             Else
                 hsl1.Lightness = (slope2 * (int1 - 128)) + start_value
             End If
-            ' Column 256 gives a value below 0, so the result is clamped to the 0 to 1 range.
+            ' The result is clamped to the 0 to 1 range.
             If hsl1.Lightness < 0 Then hsl1.Lightness = 0
             If hsl1.Lightness > 1 Then hsl1.Lightness = 1
 
