@@ -830,8 +830,8 @@ Partial Public Class Form7
         ' Captured before the loop because hsl_color.Lightness is overwritten on every column.
         ' Only Lightness changes, so the other HSL fields stay those of the picked color.
         Dim originallightness As Double = hsl_color.Lightness
-        ' Example for L = 0.5: column 1 gets about 0.996, column 127 about 0.504, column 128
-        ' exactly 0.5, column 255 reaches 0, and column 256 gives -0.004 before clamping.
+        ' Example for L = 0.5: column 0 gets 1, column 1 about 0.996, column 127 about 0.504,
+        ' column 128 exactly 0.5 and column 255 reaches 0.
         Dim slopeL1 As Double = (originallightness - 1) / 128
         Dim slopeL2 As Double = (-originallightness / 127)
 
@@ -845,7 +845,7 @@ Partial Public Class Form7
         'In short:             if L < 128 then L_new = slope_L1 * L + 1
         '                           else L_new = slope_L2 * (L - 128) + L_original
 
-        For i As Integer = 1 To 256
+        For i As Integer = 0 To 255
 
             If i < 128 Then
                 hsl_color.Lightness = (slopeL1 * i + 1)
@@ -855,7 +855,6 @@ Partial Public Class Form7
 
             'Keep the lightness within its range.
             If hsl_color.Lightness < 0 Then hsl_color.Lightness = 0
-            ' Clamping is what keeps column 256 at 0.
             If hsl_color.Lightness > 1 Then hsl_color.Lightness = 1
 
             rgb_color = HSL_To_RGB(hsl_color)
