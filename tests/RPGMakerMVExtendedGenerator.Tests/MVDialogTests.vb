@@ -330,6 +330,8 @@ Public Class MVDialogTests
                        If pass = 2 Then w = Restarted(w)
                        PickBody(w, "Hand", 2)
                        Assert.Equal(Color.FromArgb(200, 200, 255).ToArgb(), PreviewPixel(w, "TV", 30, 30).ToArgb())
+                       Assert.Equal(Color.FromArgb(200, 200, 255).ToArgb(), PreviewPixel(w, "TVD", 30, 22).ToArgb())
+                       Assert.Equal(Color.FromArgb(200, 200, 255).ToArgb(), PreviewPixel(w, "SV", 30, 30).ToArgb())
                        ' The first FG layer, on the skin colour, is drawn over the second.
                        Assert.Equal(Color.FromArgb(200, 200, 255).ToArgb(), PreviewPixel(w, "FG", 30, 30).ToArgb())
                    Next
