@@ -47,7 +47,7 @@ Partial Public Class Form3
         Else
             UpdateResourceData()
         End If
-        If (myMasks.Count > 0) Then
+        If (myMasksColors.Count > 0) Then
             lstMask.Items(0).Selected = True
         Else
             UpdateMaskData()

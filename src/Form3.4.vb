@@ -163,13 +163,13 @@ Partial Public Class Form3
         ' lstMask.
         lstFileMask.Items.Add("None")
 
-        Dim MaskCount As Integer = myMasks.Count
+        Dim MaskCount As Integer = myMasksColors.Count
 
         For i As Integer = 1 To MaskCount
             Dim Preview As System.Drawing.Image = New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(Preview)
 
-            g.FillRectangle(New SolidBrush(myMasks(i - 1)), New Rectangle(0, 0, 16, 16))
+            g.FillRectangle(New SolidBrush(myMasksColors(i - 1).RGB), New Rectangle(0, 0, 16, 16))
             g.Dispose()
 
             ' Image index i - 1 matches the order the swatches are added to imlMask.

@@ -550,7 +550,7 @@ Partial Public Class Form3
     Private Sub btnRemoveMask_Click(sender As Object, e As EventArgs) Handles btnRemoveMask.Click
         If lstMask.SelectedIndices.Count > 0 Then
             Dim mask_id As Integer = lstMask.SelectedIndices(0)
-            myMasks.RemoveAt(mask_id)
+            myMasksColors.RemoveAt(mask_id)
             UpdateMaskList()
             If lstMask.Items.Count > mask_id Then
                 lstMask.SelectedIndices.Clear()

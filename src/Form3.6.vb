@@ -228,7 +228,11 @@ Partial Public Class Form3
 
     Private Sub btnAddMask_Click(sender As Object, e As EventArgs) Handles btnAddMask.Click
         ' A new mask starts as black until it is edited.
-        myMasks.Add(Color.FromArgb(0, 0, 0))
+        Dim newMask As gen3Mask
+        newMask.Name = "New mask"
+        newMask.RGB = Color.FromArgb(0, 0, 0)
+        newMask.AffectAll = False
+        myMasksColors.Add(newMask)
         UpdateMaskList()
         lstMask.Items(lstMask.Items.Count - 1).Selected = True
         lstMask.Select()
@@ -239,11 +243,15 @@ Partial Public Class Form3
             Dim lstIndex As Integer = lstMask.SelectedIndices.Item(0)
             Dim myDialog As New ColorDialog()
             myDialog.AllowFullOpen = True
-            myDialog.Color = myMasks.Item(lstIndex)
+            ' gen3Mask is a structure, so the edited copy is written back in place.
+            Dim currentMask As gen3Mask = myMasksColors.Item(lstIndex)
+            myDialog.Color = currentMask.RGB
             myDialog.FullOpen = True
             myDialog.ShowHelp = False
             If myDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                myMasks.Item(lstIndex) = myDialog.Color
+                currentMask.RGB = myDialog.Color
+                myMasksColors.Insert(lstIndex, currentMask)
+                myMasksColors.RemoveAt(lstIndex + 1)
                 UpdateMaskList()
                 ' UpdateMaskList rebuilds the items, so the edited entry is selected again by
                 ' index.
