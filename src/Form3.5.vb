@@ -462,6 +462,9 @@ Partial Public Class Form3
     Private Sub lstTemplatePriority_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTemplatePriority.SelectedIndexChanged
         UpdatePriorityData()
     End Sub
+    Private Sub lstMask_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstMask.SelectedIndexChanged
+        UpdateMaskData()
+    End Sub
     Private Sub btnUpdateCategoryName_Click(sender As Object, e As EventArgs) Handles btnUpdateCategoryName.Click
         Dim tmp As gen2Category
         Dim partCount As Integer

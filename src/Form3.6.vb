@@ -266,6 +266,10 @@ Partial Public Class Form3
         UpdateFileList()
     End Sub
 
+    Private Sub cmbResourceCategory_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbResourceCategory.SelectedIndexChanged
+        UpdateResourcePartList()
+    End Sub
+
     Private Sub lstResourceFiles_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles lstResourceFiles.SelectedIndexChanged
         UpdateFileData()
     End Sub
@@ -304,7 +308,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub btnImportIcon_Click(sender As Object, e As EventArgs) Handles btnImportFile.Click
+    Private Sub btnImportIcon_Click(sender As Object, e As EventArgs) Handles btnImportIcon.Click
         Dim OpenDialog As New OpenFileDialog
         OpenDialog.CheckFileExists = True
         OpenDialog.CheckPathExists = True

@@ -251,10 +251,6 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub btnImportIcon_Click_1(sender As Object, e As EventArgs) Handles btnImportIcon.Click
-
-    End Sub
-
     Private Sub dataResources_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dataResources.CellContentClick
 
     End Sub
