@@ -282,6 +282,7 @@ Partial Public Class Form3
             Next
 
             ctpl.Coloring = tpl.Coloring
+            ctpl.ElementsPerSheet = tpl.ElementsPerSheet
 
             destination.Add(ctpl)
         Next
@@ -488,6 +489,7 @@ Partial Public Class Form3
             tpl.Dimension.Y = CInt(Val(txtTemplateY.Text))
             ' The priority list object is shared with the stored template, not copied.
             tpl.Priorities = myTemplates(lstTemplates.SelectedIndex).Priorities
+            tpl.ElementsPerSheet = myTemplates(lstTemplates.SelectedIndex).ElementsPerSheet
 
             Dim FileCount As Integer = 0
 

@@ -262,6 +262,8 @@ Partial Public Class Form3
                 Dim filename As String = rsc.Category & "_" & rsc.Name & "_icon.png"
                 If IO.File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & filename) Then
                     picIcon.Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & filename)
+                Else
+                    picIcon.Image = Nothing
                 End If
             Else
                 picIcon.Image = Nothing

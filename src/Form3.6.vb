@@ -383,6 +383,8 @@ Partial Public Class Form3
             Dim myCat As gen2Category = myCategories(cmbResourceCategory.SelectedIndex)
             Dim myFile As gen2FileInfo = myRes.Files(myTemp)(lstResourceFiles.SelectedIndex)
             Dim resourcefile As String = myCat.Name & "_" & myRes.Name & "_" & myFile.Name
+            SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & resourcefile & ".png")
+            SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & resourcefile & "_c.png")
             myRes.Files(myTemp).RemoveAt(lstResourceFiles.SelectedIndex)
             myResources.Insert(dataResources.SelectedRows.Item(0).Index, myRes)
             myResources.RemoveAt(dataResources.SelectedRows.Item(0).Index + 1)
@@ -502,7 +504,7 @@ Partial Public Class Form3
                     If Not myRes.MaskColors.Contains(item) Then myRes.MaskColors.Add(item)
                 Next
             Else
-                myFile.hasMaskFile = True
+                myFile.hasMaskFile = False
                 If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")
             End If
         ElseIf myTemp.Coloring = gen2TemplateColoring.SubFiles Then
@@ -535,7 +537,7 @@ Partial Public Class Form3
                             If Not totalMaskID.Contains(item) Then totalMaskID.Add(item)
                         Next
                     Else
-                        If Not totalMaskID.Contains(myFile.MaskID) Then totalMaskID.Add(myFile.MaskID)
+                        If Not totalMaskID.Contains(myFile.MaskID) And myFile.MaskID > -1 Then totalMaskID.Add(myFile.MaskID)
                     End If
                 Next
             Next

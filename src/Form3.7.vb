@@ -52,7 +52,7 @@ Partial Public Class Form3
                     Dim tCount As Integer = tResource.Files(i - 1).Count
                     ':Removing all the files related to the template
                     For j As Integer = tCount To 1 Step -1
-                        Dim tFilename As String = tResource.Category & "_" & tResource.Name & "_" & tResource.Files(i - 1)(j - 1).Name
+                        Dim tFilename As String = tCat & "_" & tName & "_" & tResource.Files(i - 1)(j - 1).Name
                         'Deleting the files
                         SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tFilename & ".png")
                         SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tFilename & "_c.png")
@@ -103,15 +103,14 @@ Partial Public Class Form3
             For j As Integer = tCount To 1 Step -1
 
                 Dim tFilename As String = tResource.Category & "_" & tResource.Name & "_" & tResource.Files(i - 1)(j - 1).Name
-                Dim tIcon As String = tResource.Category & "_" & tResource.Name & "_icon.png"
 
                 SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tFilename & ".png")
                 SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tFilename & "_c.png")
-                SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tIcon)
 
                 tResource.Files(i - 1).RemoveAt(j - 1)
             Next j
         Next
+        SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tResource.Category & "_" & tResource.Name & "_icon.png")
         myResources.RemoveAt(dataResources.SelectedRows(0).Index)
         UpdateResourceList()
         ' After removal the first row is selected. If the grid is empty, UpdateResourceData is
@@ -127,14 +126,14 @@ Partial Public Class Form3
     Private Sub btnAddResource_Click(sender As Object, e As EventArgs) Handles btnAddResource.Click
         Dim tResource As New gen2Resource
 
-        ' Needs at least one category and one part to exist.
+        ' Needs a first category with at least one part.
         tResource.Category = myCategories(0).Name
         tResource.Credits = ""
         tResource.hasIcon = False
         tResource.MaskColors = New List(Of Integer)
         ' With 4 resources the new one is named NewResource5.
         tResource.Name = "NewResource" & (myResources.Count + 1).ToString
-        tResource.Part = myParts(0).Name
+        tResource.Part = myParts(myCategories(0).Parts(0)).Name
 
         ' One file list per template. For example, 3 templates give Files(0) to Files(2).
         ReDim tResource.Files(0 To myTemplates.Count - 1)
