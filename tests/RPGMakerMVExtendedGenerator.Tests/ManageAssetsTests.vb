@@ -1,0 +1,211 @@
+Imports RPG_Maker_MV_Extended_Generator
+
+Public Class ManageAssetsTests
+
+    ''' <summary>
+    ''' Starts on a fresh folder in Advanced mode with the sample imported; the second male body,
+    ''' which has no mask file, is left out.
+    ''' </summary>
+    Private Shared Function Advanced() As Form6
+        FreshFolder()
+        Dim w = MainWindow()
+        w.Show()
+        w.mnuModeAdvanced.PerformClick()
+        Dim folder = GeneratorFolder()
+        File.Delete(Path.Combine(folder, "TV", "Male", "TV_Body_p02.png"))
+        ImportThroughForm2(w, folder)
+        Return w
+    End Function
+
+    ''' <summary>
+    ''' Opens "Manage assets..." from the main window, runs steps on Form3 from its own message loop
+    ''' (so its message boxes and file dialogs get answered), then presses OK.
+    ''' </summary>
+    Private Shared Sub Manage(w As Form6, steps As Action(Of Form3))
+        Dim failure As Exception = Nothing
+        Ui.Answer(New Action(Of Form)(Sub(f) f.BeginInvoke(Sub()
+                                                                 Try
+                                                                     steps(CType(f, Form3))
+                                                                     CType(f, Form3).btnOK.PerformClick()
+                                                                 Catch ex As Exception
+                                                                     failure = ex
+                                                                     f.Close()
+                                                                 End Try
+                                                             End Sub)))
+        w.mnuManageAssets.PerformClick()
+        If failure IsNot Nothing Then Throw New Exception("Manage assets failed", failure)
+    End Sub
+
+    ''' <summary>Closes the main window and starts it again in Advanced mode, from data.dat.</summary>
+    Private Shared Function Restart(w As Form6) As Form6
+        w.Dispose()
+        generatorMode = gen2Mode.MV
+        EmptyGeneratorData()
+        w = MainWindow()
+        w.Show()
+        w.mnuModeAdvanced.PerformClick()
+        Return w
+    End Function
+
+    Private Shared Function Res(name As String) As String
+        Return Path.Combine(MyPath, "Resources", name)
+    End Function
+
+    ''' <summary>Picks the category, the part and the first resource in the main window.</summary>
+    Private Shared Sub Pick(w As Form6, category As String, part As String)
+        w.lstCategory.SelectedIndex = w.lstCategory.Items.IndexOf(category)
+        w.lstParts.SelectedIndex = w.lstParts.Items.IndexOf(part)
+        w.lstElements.Items(1).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub TemplatesAreAddedRenamedAndRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.btnAddTemplate.PerformClick()
+                                 Assert.Equal("New template (Key1) - 100 × 100", m.lstTemplates.Text)
+                                 m.lstTemplates.SelectedIndex = 1
+                                 m.txtTemplateKey.Text = "SV"
+                                 Ui.Answer(DialogResult.OK)
+                                 m.btnUpdateTemplate.PerformClick()
+                                 Assert.Contains("Duplicate key", Ui.Messages.Last())
+                                 Assert.Equal("TV", m.txtTemplateKey.Text)
+                                 m.txtTemplateKey.Text = "TW"
+                                 m.btnUpdateTemplate.PerformClick()
+                                 m.lstTemplates.SelectedIndex = 4
+                                 Ui.Answer(DialogResult.Yes)
+                                 m.btnRemoveTemplate.PerformClick()
+                             End Sub)
+                   Assert.True(File.Exists(Res("Male_Kadokawa_Body_p01_TW_Body_c.png")))
+                   Assert.False(File.Exists(Res("Male_Kadokawa_Body_p01_TV_Body.png")))
+                   For i = 1 To 2
+                       Assert.Equal({"FG", "TW", "TVD", "SV"}, myTemplates.Select(Function(t) t.Key).ToArray())
+                       Assert.Equal(New Point(4, 2), myTemplates(1).ElementsPerSheet)
+                       Pick(w, "Male", "Body")
+                       Assert.Equal(Grey, PreviewPixel(w, "TW", 30, 30).R)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CategoriesAreAddedRenamedDuplicatedAndRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage2
+                                 m.btnAddCategory.PerformClick()
+                                 m.txtCategoryName.Text = "Elf"
+                                 m.lstParts.SetItemChecked(2, True)
+                                 m.btnUpdateCategoryName.PerformClick()
+                                 m.lstCategories.SelectedIndex = 0
+                                 m.btnDuplicateCategory.PerformClick()
+                                 m.lstCategories.SelectedIndex = 1
+                                 Ui.Answer(DialogResult.Yes)
+                                 m.btnRemoveCategory.PerformClick()
+                             End Sub)
+                   Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_TV_Body.png")))
+                   For i = 1 To 2
+                       Assert.Equal({"Male", "Kid", "Elf", "Male_Copy"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                       Assert.Equal(2, myResources.Count)
+                       w.lstCategory.SelectedIndex = 2
+                       Assert.Equal({"Front Hair"}, w.lstParts.Items.Cast(Of String).ToArray())
+                       w.lstCategory.SelectedIndex = 3
+                       Assert.Equal(19, w.lstParts.Items.Count)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PartsAreAddedRenamedMovedAndRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage2
+                                 m.btnAddNewPart.PerformClick()
+                                 Assert.Equal(19, m.lstParts.SelectedIndex)
+                                 m.txtPartFolder.Text = "Body"
+                                 Ui.Answer(DialogResult.OK)
+                                 m.btnUpdatePart.PerformClick()
+                                 Assert.Contains("Duplicate key", Ui.Messages.Last())
+                                 m.btnRemovePart.PerformClick()
+                                 m.lstParts.SelectedIndex = 2
+                                 m.txtPartName.Text = "Fringe"
+                                 Ui.Answer(DialogResult.Yes)
+                                 m.btnUpdatePart.PerformClick()
+                                 m.lstParts.SelectedIndex = 1
+                                 m.btnPartUp.PerformClick()
+                             End Sub)
+                   For i = 1 To 2
+                       Assert.Equal({"Face", "Body", "Fringe"}, myParts.Take(3).Select(Function(p) p.Name).ToArray())
+                       Assert.Equal(19, myParts.Count)
+                       Pick(w, "Male", "Fringe")
+                       Assert.Equal({"Body", "Face", "Fringe"}, w.lstParts.Items.Cast(Of String).Take(3).ToArray())
+                       Assert.Equal(Grey, PreviewPixel(w, "TV", 30, 30).R)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SubpartsAreAddedAndRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage2
+                                 m.lstParts.SelectedIndex = 0
+                                 m.btnSubPartAdd.PerformClick()
+                                 m.txtSubPartName.Text = "Scar"
+                                 m.lstSubParts.SelectedIndex = 1
+                                 m.btnSubPartRemove.PerformClick()
+                                 Ui.Answer(DialogResult.Yes)
+                                 m.btnUpdatePart.PerformClick()
+                             End Sub)
+                   For i = 1 To 2
+                       Assert.Equal({"Body", "Scar"}, myParts(0).Subparts.ToArray())
+                       Pick(w, "Male", "Body")
+                       ' The side view drew its body as "body", which is gone from its drawing order.
+                       Assert.Equal(0, PreviewPixel(w, "SV", 30, 30).A)
+                       Assert.Equal(Grey, PreviewPixel(w, "TV", 30, 30).R)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DrawingOrderIsEditedAndReset()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage3
+                                 m.lstTemplatePriority.SelectedIndex = 1
+                                 m.lstTemplateSubParts.SelectedItem = "Body"
+                                 m.btnPriorityRemoveSubPart.PerformClick()
+                                 m.lstTemplateSubParts.SelectedIndex = 1
+                                 m.btnPriorityUpSubPart.PerformClick()
+                                 m.btnUpdateTemplatePriority.PerformClick()
+                             End Sub)
+                   For i = 1 To 2
+                       Assert.Equal({"Cloak2", "Wing2", "Tail2"}, myTemplates(1).Priorities.Take(3).ToArray())
+                       Assert.DoesNotContain("Body", myTemplates(1).Priorities)
+                       Pick(w, "Male", "Body")
+                       Assert.Equal(0, PreviewPixel(w, "TV", 30, 30).A)
+                       w = Restart(w)
+                   Next
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage3
+                                 m.lstTemplatePriority.SelectedIndex = 1
+                                 m.btnResetPriorities.PerformClick()
+                             End Sub)
+                   For i = 1 To 2
+                       Assert.Equal("Wing2", myTemplates(1).Priorities(0))
+                       Pick(w, "Male", "Body")
+                       Assert.Equal(Grey, PreviewPixel(w, "TV", 30, 30).R)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+End Class
