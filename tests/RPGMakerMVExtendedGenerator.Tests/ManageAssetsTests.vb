@@ -3,8 +3,8 @@ Imports RPG_Maker_MV_Extended_Generator
 Public Class ManageAssetsTests
 
     ''' <summary>
-    ''' Starts on a fresh folder in Advanced mode with the sample imported; the second male body,
-    ''' which has no mask file, is left out.
+    ''' Starts on a fresh folder in Advanced mode with the sample imported. Each layer the import
+    ''' marks as masked has its mask: the damage bodies get one, the second male body is left out.
     ''' </summary>
     Private Shared Function Advanced() As Form6
         FreshFolder()
@@ -13,6 +13,9 @@ Public Class ManageAssetsTests
         w.mnuModeAdvanced.PerformClick()
         Dim folder = GeneratorFolder()
         File.Delete(Path.Combine(folder, "TV", "Male", "TV_Body_p02.png"))
+        For Each cat In {"Male", "Female"}
+            Picture(Path.Combine(folder, "TVD", cat, "TVD_Body_p01_c.png"), 144, 48, Skin)
+        Next
         ImportThroughForm2(w, folder)
         Return w
     End Function
@@ -203,6 +206,119 @@ Public Class ManageAssetsTests
                        Assert.Equal("Wing2", myTemplates(1).Priorities(0))
                        Pick(w, "Male", "Body")
                        Assert.Equal(Grey, PreviewPixel(w, "TV", 30, 30).R)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MaskColoursAreAddedEditedAndRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage3
+                                 m.btnAddMask.PerformClick()
+                                 m.btnAddMask.PerformClick()
+                                 Assert.Equal(26, m.lstMask.Items.Count)
+                                 m.btnRemoveMask.PerformClick()
+                                 m.lstMask.Items(24).Selected = True
+                                 Ui.Answer(New Action(Of Form)(Sub(f)
+                                                                   Dim t = f.GetType()
+                                                                   Do While t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing
+                                                                       t = t.BaseType
+                                                                   Loop
+                                                                   CType(t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ColorDialog).Color = Color.FromArgb(10, 200, 30)
+                                                                   f.DialogResult = DialogResult.OK
+                                                               End Sub))
+                                 m.btnEditMask.PerformClick()
+                                 ' The face picture of the first male body takes the new colour.
+                                 m.TabControl1.SelectedTab = m.TabPage4
+                                 m.dataResources.Rows(0).Selected = True
+                                 Assert.Equal(26, m.lstFileMask.Items.Count)
+                                 m.lstFileMask.Items(25).Selected = True
+                                 m.btnUpdateFileData.PerformClick()
+                             End Sub)
+                   For i = 1 To 2
+                       Assert.Equal(25, myMasksColors.Count)
+                       Assert.Equal(Color.FromArgb(10, 200, 30).ToArgb(), myMasksColors(24).RGB.ToArgb())
+                       Pick(w, "Male", "Body")
+                       Assert.Equal(2, w.lstColors.Items.Count)
+                       ' Colour 1 is the face's mask colour, the first one its files use.
+                       w.lstGradients.Items(1).Selected = True
+                       Assert.Equal(Color.FromArgb(255, 200, 200).ToArgb(), PreviewPixel(w, "FG", 30, 30).ToArgb())
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AResourceIsAddedWithItsIconAndFiles()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Dim dir = Scratch()
+                   Picture(Path.Combine(dir, "icon.png"), 64, 64, Color.Green)
+                   Picture(Path.Combine(dir, "wrong.png"), 144, 144, Color.Gray)
+                   Picture(Path.Combine(dir, "hair.png"), 144, 192, Color.FromArgb(150, 150, 150))
+                   Picture(Path.Combine(dir, "mask.png"), 144, 192, Hair)
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage4
+                                 m.btnAddResource.PerformClick()
+                                 m.txtResourceName.Text = "Bob"
+                                 m.cmbResourceCategory.SelectedIndex = 1
+                                 m.cmbResourcePart.SelectedItem = "Front Hair"
+                                 Ui.Answer(Path.Combine(dir, "icon.png"))
+                                 m.btnImportIcon.PerformClick()
+                                 m.btnUpdateResource.PerformClick()
+                                 m.cmbFileTemplate.SelectedIndex = 1
+                                 m.btnAddFile.PerformClick()
+                                 m.cmbFileSubPart.SelectedItem = "FrontHair1"
+                                 Ui.Answer(Path.Combine(dir, "wrong.png"), DialogResult.OK)
+                                 m.btnImportFile.PerformClick()
+                                 Assert.Contains("Wrong dimensions", Ui.Messages.Last())
+                                 Assert.Null(m.picFile.Image)
+                                 Ui.Answer(Path.Combine(dir, "hair.png"), Path.Combine(dir, "mask.png"))
+                                 m.btnImportFile.PerformClick()
+                                 m.btnImportMaskFile.PerformClick()
+                                 m.btnUpdateFileData.PerformClick()
+                             End Sub)
+                   Assert.True(File.Exists(Res("Female_Bob_icon.png")))
+                   Assert.True(File.Exists(Res("Female_Bob_TV_FrontHair1_1_c.png")))
+                   For i = 1 To 2
+                       Dim bob = myResources.Last()
+                       Assert.Equal({"Female", "Front Hair", "Bob", "True"}, {bob.Category, bob.Part, bob.Name, bob.hasIcon.ToString()})
+                       Assert.Equal({2}, bob.MaskColors.ToArray())
+                       Pick(w, "Female", "Front Hair")
+                       w.lstElements.Items(2).Selected = True
+                       Assert.Equal(150, PreviewPixel(w, "TV", 30, 30).R)
+                       w = Restart(w)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AResourceLosesAFileIsRenamedAndRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage4
+                                 m.dataResources.Rows(1).Selected = True
+                                 m.cmbFileTemplate.SelectedIndex = 1
+                                 m.btnRemoveFile.PerformClick()
+                                 Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_TV_Body_c.png")))
+                                 m.txtResourceName.Text = "Old"
+                                 Ui.Answer(DialogResult.Yes)
+                                 m.btnUpdateResource.PerformClick()
+                                 Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_SV_body.png")))
+                                 Assert.True(File.Exists(Res("Female_Old_icon.png")))
+                                 m.dataResources.Rows(1).Selected = True
+                                 Ui.Answer(DialogResult.Yes)
+                                 m.btnRemoveResource.PerformClick()
+                             End Sub)
+                   Assert.False(File.Exists(Res("Female_Old_icon.png")))
+                   For i = 1 To 2
+                       Assert.Equal(3, myResources.Count)
+                       w.lstCategory.SelectedIndex = 1
+                       Assert.Equal(1, w.lstElements.Items.Count)
                        w = Restart(w)
                    Next
                End Sub)
