@@ -505,6 +505,7 @@ Partial Public Class Form3
                 Next
             Else
                 myFile.hasMaskFile = False
+                If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png") Then File.Delete(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png")
                 If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")
             End If
         ElseIf myTemp.Coloring = gen2TemplateColoring.SubFiles Then

@@ -168,6 +168,7 @@ Public Class ManageAssetsTests
                              End Sub)
                    For i = 1 To 2
                        Assert.Equal({"Body", "Scar"}, myParts(0).Subparts.ToArray())
+                       Assert.Equal(New Point(4, 8), myTemplates(2).ElementsPerSheet)
                        Pick(w, "Male", "Body")
                        ' The side view drew its body as "body", which is gone from its drawing order.
                        Assert.Equal(0, PreviewPixel(w, "SV", 30, 30).A)
@@ -217,6 +218,8 @@ Public Class ManageAssetsTests
                    Dim w = Advanced()
                    Manage(w, Sub(m)
                                  m.TabControl1.SelectedTab = m.TabPage3
+                                 m.lstMask.SelectedItems.Clear()
+                                 Assert.False(m.btnRemoveMask.Enabled)
                                  m.btnAddMask.PerformClick()
                                  m.btnAddMask.PerformClick()
                                  Assert.Equal(26, m.lstMask.Items.Count)
@@ -265,6 +268,7 @@ Public Class ManageAssetsTests
                                  m.btnAddResource.PerformClick()
                                  m.txtResourceName.Text = "Bob"
                                  m.cmbResourceCategory.SelectedIndex = 1
+                                 Assert.DoesNotContain("Beard", m.cmbResourcePart.Items.Cast(Of String))
                                  m.cmbResourcePart.SelectedItem = "Front Hair"
                                  Ui.Answer(Path.Combine(dir, "icon.png"))
                                  m.btnImportIcon.PerformClick()
@@ -296,11 +300,18 @@ Public Class ManageAssetsTests
     End Sub
 
     <Fact>
-    Public Sub AResourceLosesAFileIsRenamedAndRemoved()
+    Public Sub ResourcesLoseMasksAndFilesAreRenamedAndRemoved()
         Ui.Run(Sub()
                    Dim w = Advanced()
                    Manage(w, Sub(m)
                                  m.TabControl1.SelectedTab = m.TabPage4
+                                 m.cmbFileTemplate.SelectedIndex = 3
+                                 m.btnRemoveMaskFile.PerformClick()
+                                 m.btnUpdateFileData.PerformClick()
+                                 Assert.False(File.Exists(Res("Male_Kadokawa_Body_p01_SV_body_c.png")))
+                                 m.cmbFileTemplate.SelectedIndex = 0
+                                 m.lstFileMask.Items(0).Selected = True
+                                 m.btnUpdateFileData.PerformClick()
                                  m.dataResources.Rows(1).Selected = True
                                  m.cmbFileTemplate.SelectedIndex = 1
                                  m.btnRemoveFile.PerformClick()
@@ -317,6 +328,10 @@ Public Class ManageAssetsTests
                    Assert.False(File.Exists(Res("Female_Old_icon.png")))
                    For i = 1 To 2
                        Assert.Equal(3, myResources.Count)
+                       ' The male body keeps one colour, its skin mask, and its side view is drawn.
+                       Pick(w, "Male", "Body")
+                       Assert.Equal(1, w.lstColors.Items.Count)
+                       Assert.Equal(Grey, PreviewPixel(w, "SV", 30, 30).R)
                        w.lstCategory.SelectedIndex = 1
                        Assert.Equal(1, w.lstElements.Items.Count)
                        w = Restart(w)
