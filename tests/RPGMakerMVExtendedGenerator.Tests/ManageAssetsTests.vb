@@ -50,6 +50,18 @@ Public Class ManageAssetsTests
         Return w
     End Function
 
+    ''' <summary>Answers a colour dialog: Mono's dialog form holds its ColorDialog as "owner".</summary>
+    Private Shared Function ChooseColour(c As Color) As Action(Of Form)
+        Return Sub(f)
+                   Dim t = f.GetType()
+                   Do While t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing
+                       t = t.BaseType
+                   Loop
+                   CType(t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ColorDialog).Color = c
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
     Private Shared Function Res(name As String) As String
         Return Path.Combine(MyPath, "Resources", name)
     End Function
@@ -225,14 +237,7 @@ Public Class ManageAssetsTests
                                  Assert.Equal(26, m.lstMask.Items.Count)
                                  m.btnRemoveMask.PerformClick()
                                  m.lstMask.Items(24).Selected = True
-                                 Ui.Answer(New Action(Of Form)(Sub(f)
-                                                                   Dim t = f.GetType()
-                                                                   Do While t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing
-                                                                       t = t.BaseType
-                                                                   Loop
-                                                                   CType(t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ColorDialog).Color = Color.FromArgb(10, 200, 30)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               End Sub))
+                                 Ui.Answer(ChooseColour(Color.FromArgb(10, 200, 30)))
                                  m.btnEditMask.PerformClick()
                                  ' The face picture of the first male body takes the new colour.
                                  m.TabControl1.SelectedTab = m.TabPage4
@@ -321,7 +326,6 @@ Public Class ManageAssetsTests
                                  m.btnUpdateResource.PerformClick()
                                  Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_SV_body.png")))
                                  Assert.True(File.Exists(Res("Female_Old_icon.png")))
-                                 m.dataResources.Rows(1).Selected = True
                                  Ui.Answer(DialogResult.Yes)
                                  m.btnRemoveResource.PerformClick()
                              End Sub)
