@@ -262,6 +262,8 @@ Partial Public Class Form3
                 Dim filename As String = rsc.Category & "_" & rsc.Name & "_icon.png"
                 If IO.File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & filename) Then
                     picIcon.Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & filename)
+                Else
+                    picIcon.Image = Nothing
                 End If
             Else
                 picIcon.Image = Nothing
@@ -462,6 +464,9 @@ Partial Public Class Form3
     Private Sub lstTemplatePriority_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTemplatePriority.SelectedIndexChanged
         UpdatePriorityData()
     End Sub
+    Private Sub lstMask_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstMask.SelectedIndexChanged
+        UpdateMaskData()
+    End Sub
     Private Sub btnUpdateCategoryName_Click(sender As Object, e As EventArgs) Handles btnUpdateCategoryName.Click
         Dim tmp As gen2Category
         Dim partCount As Integer
@@ -550,7 +555,7 @@ Partial Public Class Form3
     Private Sub btnRemoveMask_Click(sender As Object, e As EventArgs) Handles btnRemoveMask.Click
         If lstMask.SelectedIndices.Count > 0 Then
             Dim mask_id As Integer = lstMask.SelectedIndices(0)
-            myMasks.RemoveAt(mask_id)
+            myMasksColors.RemoveAt(mask_id)
             UpdateMaskList()
             If lstMask.Items.Count > mask_id Then
                 lstMask.SelectedIndices.Clear()

@@ -228,7 +228,11 @@ Partial Public Class Form3
 
     Private Sub btnAddMask_Click(sender As Object, e As EventArgs) Handles btnAddMask.Click
         ' A new mask starts as black until it is edited.
-        myMasks.Add(Color.FromArgb(0, 0, 0))
+        Dim newMask As gen3Mask
+        newMask.Name = "New mask"
+        newMask.RGB = Color.FromArgb(0, 0, 0)
+        newMask.AffectAll = False
+        myMasksColors.Add(newMask)
         UpdateMaskList()
         lstMask.Items(lstMask.Items.Count - 1).Selected = True
         lstMask.Select()
@@ -239,11 +243,15 @@ Partial Public Class Form3
             Dim lstIndex As Integer = lstMask.SelectedIndices.Item(0)
             Dim myDialog As New ColorDialog()
             myDialog.AllowFullOpen = True
-            myDialog.Color = myMasks.Item(lstIndex)
+            ' gen3Mask is a structure, so the edited copy is written back in place.
+            Dim currentMask As gen3Mask = myMasksColors.Item(lstIndex)
+            myDialog.Color = currentMask.RGB
             myDialog.FullOpen = True
             myDialog.ShowHelp = False
             If myDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                myMasks.Item(lstIndex) = myDialog.Color
+                currentMask.RGB = myDialog.Color
+                myMasksColors.Insert(lstIndex, currentMask)
+                myMasksColors.RemoveAt(lstIndex + 1)
                 UpdateMaskList()
                 ' UpdateMaskList rebuilds the items, so the edited entry is selected again by
                 ' index.
@@ -256,6 +264,10 @@ Partial Public Class Form3
 
     Private Sub cmbFileTemplate_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbFileTemplate.SelectedIndexChanged
         UpdateFileList()
+    End Sub
+
+    Private Sub cmbResourceCategory_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbResourceCategory.SelectedIndexChanged
+        UpdateResourcePartList()
     End Sub
 
     Private Sub lstResourceFiles_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles lstResourceFiles.SelectedIndexChanged
@@ -296,7 +308,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub btnImportIcon_Click(sender As Object, e As EventArgs) Handles btnImportFile.Click
+    Private Sub btnImportIcon_Click(sender As Object, e As EventArgs) Handles btnImportIcon.Click
         Dim OpenDialog As New OpenFileDialog
         OpenDialog.CheckFileExists = True
         OpenDialog.CheckPathExists = True
@@ -371,6 +383,8 @@ Partial Public Class Form3
             Dim myCat As gen2Category = myCategories(cmbResourceCategory.SelectedIndex)
             Dim myFile As gen2FileInfo = myRes.Files(myTemp)(lstResourceFiles.SelectedIndex)
             Dim resourcefile As String = myCat.Name & "_" & myRes.Name & "_" & myFile.Name
+            SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & resourcefile & ".png")
+            SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & resourcefile & "_c.png")
             myRes.Files(myTemp).RemoveAt(lstResourceFiles.SelectedIndex)
             myResources.Insert(dataResources.SelectedRows.Item(0).Index, myRes)
             myResources.RemoveAt(dataResources.SelectedRows.Item(0).Index + 1)
@@ -490,7 +504,8 @@ Partial Public Class Form3
                     If Not myRes.MaskColors.Contains(item) Then myRes.MaskColors.Add(item)
                 Next
             Else
-                myFile.hasMaskFile = True
+                myFile.hasMaskFile = False
+                If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png") Then File.Delete(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png")
                 If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")
             End If
         ElseIf myTemp.Coloring = gen2TemplateColoring.SubFiles Then
@@ -523,7 +538,7 @@ Partial Public Class Form3
                             If Not totalMaskID.Contains(item) Then totalMaskID.Add(item)
                         Next
                     Else
-                        If Not totalMaskID.Contains(myFile.MaskID) Then totalMaskID.Add(myFile.MaskID)
+                        If Not totalMaskID.Contains(myFile.MaskID) And myFile.MaskID > -1 Then totalMaskID.Add(myFile.MaskID)
                     End If
                 Next
             Next
