@@ -68,8 +68,20 @@ Public Class Form2
 
     Private Sub btnBeginImport_Click(sender As Object, e As EventArgs) Handles btnBeginImport.Click
         'Importation procedure
-        Dim rpgGenPath As String = ResourcesPath()
-        Dim templateFolderPath As String = txtPageDefaultMVPath.Text
+        If Not ImportDefaultMV(txtPageDefaultMVPath.Text, ResourcesPath(), pBarPageDefaultMV, lblPageDefaultMVImportStatus) Then Exit Sub
+        ' Saves first, so that Form6 reloads the new catalogue.
+        If generatorMode = gen2Mode.MV Then SaveGeneratorMVData() Else SaveGeneratorData()
+        Form6.Initialization(Me, New EventArgs())
+        Me.Close()
+
+    End Sub
+
+    ''' <summary>
+    ''' Imports the MV Generator folder templateFolderPath into the folder rpgGenPath (ending with
+    ''' "\"), with its progress on the given bar and label. Form2 imports into the mode's folder,
+    ''' the wizard (Form7) into Resources\. Returns False when the user keeps the resources there.
+    ''' </summary>
+    Friend Shared Function ImportDefaultMV(templateFolderPath As String, rpgGenPath As String, pBarPageDefaultMV As ProgressBar, lblPageDefaultMVImportStatus As Label) As Boolean
         If Microsoft.VisualBasic.Right(templateFolderPath, 1) <> "\" Then
             templateFolderPath += "\"
 
@@ -78,7 +90,7 @@ Public Class Form2
         ' Asks before the existing resource list is replaced.
         If myResources.Count > 0 Then
             If MessageBox.Show("You already have resources with this generator. Importing MV folder will erase all your resources to replace them with RPG Maker MV's resources. Do you wish to proceed ?", "Replace all", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
-                Exit Sub
+                Return False
             End If
         End If
 
@@ -257,18 +269,15 @@ Public Class Form2
         Next
         pBarPageDefaultMV.Visible = False
         lblPageDefaultMVImportStatus.Text = "Importation completed."
-        ' Saves first, so that Form6 reloads the new catalogue.
-        If generatorMode = gen2Mode.MV Then SaveGeneratorMVData() Else SaveGeneratorData()
-        Form6.Initialization(Me, New EventArgs())
-        Me.Close()
+        Return True
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Returns {Name, Folder} of the first part listing this subpart. Otherwise it returns a
     ''' two-element array of Nothing.
     ''' </summary>
-    Private Function GetPartName(subpart As String) As String()
+    Private Shared Function GetPartName(subpart As String) As String()
         Dim res(1) As String
         For Each p In myParts
             For Each sub1 In p.Subparts

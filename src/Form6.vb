@@ -901,7 +901,7 @@ Public Class Form6
     End Sub
 
     Private Sub mnuImportResources_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportResources.Click
-        If generatorMode = gen2Mode.MV Then Form10.ShowDialog(Me) Else Form4.ShowDialog(Me)
+        If generatorMode = gen2Mode.MV Then Form10.ShowDialog(Me) Else Form7.ShowDialog(Me)
         LoadAssets()
     End Sub
 

@@ -158,23 +158,22 @@ Partial Public Class Form7
                 selectedEntries.Add(selected)
             Next
 
-            Dim min As Integer = selectedEntries(selectedEntries.Count - 1)
-            Dim max As Integer = selectedEntries(0)
-            ' Walks from the highest selected row down. Each RemoveAt then only shifts resources
-            ' above the ones still to be removed, so the remaining resource_list_id lookups stay
-            ' valid.
-            For item As Integer = min To max Step -1
+            ' Walks the selected rows from the highest down. Each RemoveAt then only shifts
+            ' resources above the ones still to be removed, so the remaining resource_list_id
+            ' lookups stay valid.
+            For n As Integer = selectedEntries.Count - 1 To 0 Step -1
+                Dim item As Integer = selectedEntries(n)
                 Dim resource As gen2Resource = myResources(resource_list_id(item))
                 Dim templateCount As Integer = myTemplates.Count
 
                 ' Files holds one collection per template, so it needs at least myTemplates.Count
-                ' entries. Each file name is queued for deletion, plus its _c.png mask name when
-                ' it has one.
+                ' entries. Each file's path is queued for deletion, plus its _c.png mask when it
+                ' has one.
                 For i As Integer = 1 To templateCount
                     For Each file As gen2FileInfo In resource.Files(i - 1)
                         Dim fileToRemove As String
-                        fileToRemove = resource.Category & "_" & resource.Name & "_" & file.Name
-                        resource_files_to_delete.Add(fileToRemove)
+                        fileToRemove = My.Application.Info.DirectoryPath & "\Resources\" & resource.Category & "_" & resource.Name & "_" & file.Name
+                        resource_files_to_delete.Add(fileToRemove & ".png")
                         If file.hasMaskFile Then resource_files_to_delete.Add(fileToRemove & "_c.png")
                     Next
                 Next
@@ -182,6 +181,31 @@ Partial Public Class Form7
             Next
             InitializeManageResourcesPage()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the templates as "Name (Key)", draws them in pnlManageTemplates and selects the first,
+    ''' which fills the boxes.
+    ''' </summary>
+    Private Sub InitializeTemplateManagePage()
+        ' Positions left from a new template's page would count in the drawing's size.
+        total_viable_positions = New List(Of Rectangle)
+        lstManageTemplateList.BeginUpdate()
+        lstManageTemplateList.Items.Clear()
+        For Each template In myTemplates
+            lstManageTemplateList.Items.Add(template.Name & " (" & template.Key & ")")
+        Next
+        lstManageTemplateList.EndUpdate()
+        DrawEditTemplates()
+        If lstManageTemplateList.Items.Count > 0 Then lstManageTemplateList.SelectedIndex = 0
+
+        grpPageManageTemplates.Visible = True
+        grpPageStart.Visible = False
+        grpPageTemplateParts.Visible = False
+        grpPageTemplateCategories.Visible = False
+        grpPageTemplateSummary.Visible = False
+        btnBack.Enabled = True
+        btnNext.Enabled = True
     End Sub
 
     Private Sub btnManageTemplateEdit_Click(sender As Object, e As EventArgs) Handles btnManageTemplateEdit.Click
@@ -422,6 +446,21 @@ Partial Public Class Form7
             Dim response As DialogResult = MessageBox.Show("Delete the template ?", "Template deletion", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If response = System.Windows.Forms.DialogResult.Yes Then
                 Dim newSelected As Integer = lstManageTemplateList.SelectedIndex
+                ' Each resource keeps one file list per template, by template index: its files for
+                ' this template are queued for deletion (done when the page is saved) and the list
+                ' removed, as btnEditTemplateRemove_Click does.
+                For i As Integer = 1 To myResources.Count
+                    Dim r As gen2Resource = myResources(i - 1)
+                    For Each fil As gen2FileInfo In r.Files(newSelected)
+                        Dim filename As String = My.Application.Info.DirectoryPath & "\Resources\" & r.Category & "_" & r.Name & "_" & fil.Name
+                        resource_files_to_delete.Add(filename & ".png")
+                        If fil.hasMaskFile Then resource_files_to_delete.Add(filename & "_c.png")
+                    Next
+                    Dim file_list As List(Of List(Of gen2FileInfo)) = r.Files.ToList()
+                    file_list.RemoveAt(newSelected)
+                    r.Files = file_list.ToArray
+                    myResources(i - 1) = r
+                Next
                 myTemplates.RemoveAt(newSelected)
                 InitializeTemplateManagePage()
 

@@ -242,7 +242,7 @@ Partial Public Class Form7
                             Dim lsv As New ListView
                             lsv.Parent = gbxFile
                             lsv.Name = "lsvMask_" & available_subparts(i) & "_" & cfiles.ToString
-                            lsv.Size = New Size(145, w + 15)
+                            lsv.Size = New Size(145, h + 15)
                             lsv.Location = New Point(w + 10, 30)
                             lsv.Tag = i.ToString & "_" & cfiles.ToString
 
@@ -370,7 +370,7 @@ Partial Public Class Form7
         Dim lsv As New ListView
         lsv.Parent = gbxFile
         lsv.Name = "lsvMask_" & available_subparts(id) & "_" & fid.ToString
-        lsv.Size = New Size(145, width + 15)
+        lsv.Size = New Size(145, height + 15)
         lsv.Location = New Point(width + 10, 30)
         lsv.Tag = id.ToString & "_" & fid.ToString
         lsv.View = View.SmallIcon
@@ -440,7 +440,7 @@ Partial Public Class Form7
             ' Only an exact width and height match with the template is accepted. Anything else
             ' shows a warning and changes nothing.
             If pic_tmp.Width = myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Width And pic_tmp.Height = myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Height Then
-                Dim fi As gen2FileInfo = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)(fid - 1)
+                Dim fi As gen2FileInfo = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)(GetEditResourceFileIndex(id, fid))
                 Dim s0 As String = new_manual_ressource.Category & "_" & new_manual_ressource.Name & "_" & fi.Name & ".png"
                 ' Drops an earlier, not yet saved import for this slot, so each target name stays
                 ' queued once.
@@ -480,7 +480,7 @@ Partial Public Class Form7
             If CType(c, Control).Name = "btnPicRemove_" & available_subparts(id) & "_" & fid.ToString Then btnRem = c
         Next
 
-        Dim fi As gen2FileInfo = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)(fid - 1)
+        Dim fi As gen2FileInfo = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)(GetEditResourceFileIndex(id, fid))
         Dim s0 As String = new_manual_ressource.Category & "_" & new_manual_ressource.Name & "_" & fi.Name & ".png"
         With My.Application.Info
             ' Only files that exist on disk are queued, and each path only once.
@@ -496,5 +496,22 @@ Partial Public Class Form7
         btn.Enabled = False
 
     End Sub
+
+    ''' <summary>
+    ''' The position, in the selected template's file list, of file slot fid (from 1) of subpart
+    ''' available_subparts(id): slots are numbered per subpart, the list holds every subpart's files
+    ''' in the order the slots were built.
+    ''' </summary>
+    Private Function GetEditResourceFileIndex(id As Integer, fid As Integer) As Integer
+        Dim files As List(Of gen2FileInfo) = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
+        Dim slot As Integer = 0
+        For i As Integer = 0 To files.Count - 1
+            If files(i).SubPart = available_subparts(id) Then
+                slot += 1
+                If slot = fid Then Return i
+            End If
+        Next
+        Return -1
+    End Function
 
 End Class

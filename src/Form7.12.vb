@@ -14,26 +14,25 @@ Partial Public Class Form7
         End If
 
         Dim sender_lsv As ListView = CType(sender, ListView)
-        ' The list's Tag has the form "maskIndex_filesIndex". Val gives 0 for a non-numeric part.
+        ' The list's Tag has the form "subpartIndex_slot". Val gives 0 for a non-numeric part.
         Dim tag_parts() As String = Split(sender_lsv.Tag.ToString, "_")
         Dim mask_index As Integer = Val(tag_parts(0))
-        ' This is a 1-based position in the file list. The entry it refers to sits at
-        ' mask_files_index - 1.
+        ' This is the file's slot number (from 1) among its subpart's files; the entry sits at
+        ' file_index in the template's whole file list.
         Dim mask_files_index As Integer = Val(tag_parts(1))
         Dim mask_file_list As List(Of gen2FileInfo) = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
+        Dim file_index As Integer = GetEditResourceFileIndex(mask_index, mask_files_index)
 
         If sender_lsv.SelectedIndices.Count > 0 Then
-            ' Items 0 and 1 leave MaskID unchanged. Item n sets MaskID to n - 1, so item 3 gives
-            ' MaskID 2, and ids from this list are always 1 or more.
-            If sender_lsv.SelectedIndices(0) > 1 Then
-                'We have selected a mask id > 1 (1=introduction. string)
-                Dim after_mask_files_index_fileinfo As gen2FileInfo = mask_file_list(mask_files_index - 1)
+            ' Item 0 ("None") sets MaskID -1, item n sets MaskID n - 1, so item 3 gives MaskID 2.
+            If sender_lsv.SelectedIndices(0) > -1 Then
+                Dim after_mask_files_index_fileinfo As gen2FileInfo = mask_file_list(file_index)
                 after_mask_files_index_fileinfo.MaskID = sender_lsv.SelectedIndices(0) - 1
                 ' Inserting the edited entry before the old one pushes the old one to
-                ' mask_files_index, where it is removed. This replaces the entry in place whether
+                ' file_index + 1, where it is removed. This replaces the entry in place whether
                 ' gen2FileInfo is copied by value or shared by reference.
-                mask_file_list.Insert(mask_files_index - 1, after_mask_files_index_fileinfo)
-                mask_file_list.RemoveAt(mask_files_index)
+                mask_file_list.Insert(file_index, after_mask_files_index_fileinfo)
+                mask_file_list.RemoveAt(file_index + 1)
             End If
             new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex) = mask_file_list
         End If

@@ -66,4 +66,23 @@ Partial Public Class Form7
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' Puts every page (each group box of the form) at the start page's place and size, hidden,
+    ''' and shows the start page. The Tags that handlers read with ToString start empty.
+    ''' </summary>
+    Private Sub InitializeFrames()
+        For Each page As Control In Me.Controls
+            If TypeOf page Is GroupBox Then
+                page.Location = grpPageStart.Location
+                page.Size = grpPageStart.Size
+                page.Visible = False
+            End If
+        Next
+        grpPageStart.Visible = True
+        Me.Tag = ""
+        lstColorsMask.Tag = ""
+        lstManageParts.Tag = ""
+        lstManageTemplateList.Tag = ""
+    End Sub
 End Class

@@ -139,6 +139,10 @@ Partial Public Class Form7
                 InitializeTemplatePage()
 
             Case 150 'on managing template
+                ' Files of deleted templates are deleted only here, so Discard keeps them.
+                For Each n As String In resource_files_to_delete
+                    SafeDeleteFile(n)
+                Next
                 SaveAllChanges()
 
             Case 151 'on part_page for modifying a template
@@ -445,6 +449,146 @@ Partial Public Class Form7
             InitializeManualMaskPage()
         Else
             InitializeManualFilesPage()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Goes back to the page before; from the first page of an option, to the start page as on
+    ''' opening. What the pages already changed stays in memory until the wizard saves or discards.
+    ''' </summary>
+    Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
+        Select Case phase
+            Case 101 'parts page of a new template: back to its data
+                phase = 100
+                grpPageTemplateParts.Visible = False
+                grpPageNewTemplate.Visible = True
+                CheckTemplateData()
+
+            Case 151 'parts page of an edited template: back to the template list
+                phase = 150
+                edited_template = -1
+                btnNext.Text = "|| Done ||"
+                InitializeTemplateManagePage()
+
+            Case 102, 152 'categories: back to the parts page
+                phase -= 1
+                grpPageTemplateCategories.Visible = False
+                grpPageTemplateParts.Visible = True
+
+            Case 103, 153 'summary: back to the categories
+                phase -= 1
+                btnNext.Text = "Next >>"
+                grpPageTemplateSummary.Visible = False
+                grpPageTemplateCategories.Visible = True
+
+            Case 104, 154 'summary reached without categories: back to the parts page
+                phase -= 3
+                btnNext.Text = "Next >>"
+                grpPageTemplateSummary.Visible = False
+                grpPageTemplateParts.Visible = True
+
+            Case 501, 510, 520 'a way of adding resources: back to the choice
+                phase = 500
+                grpPageImportRXGE.Visible = False
+                grpPageImportDirectory.Visible = False
+                grpPageAddManualResources.Visible = False
+                grpPageAddNewResources.Visible = True
+                btnNext.Text = "Next >>"
+                btnNext.Enabled = True
+                btnClose.Text = "Close"
+
+            Case 521 'first template page: back to the resource's data, which Next reads again
+                phase = 520
+                manual_src_pics = New List(Of Image)
+                manual_dst_paths = New List(Of String)
+                added_files = New List(Of Integer)
+                grpPageAddManualMask.Visible = False
+                grpPageAddManualFiles.Visible = False
+                grpPageAddManualResources.Visible = True
+                btnNext.Text = "Next >>"
+                CheckResourceGeneralReady()
+
+            Case Is > 521 'back to the template page before, whose pictures Next had queued
+                cpt_add_template -= 1
+                ' A mask page queued two pictures per subpart it counted, a files page one.
+                Dim n As Integer = added_files(added_files.Count - 1)
+                If myTemplates(selected_templates(cpt_add_template)).Coloring = gen2TemplateColoring.Mask Then n = 2 * n
+                manual_src_pics.RemoveRange(manual_src_pics.Count - n, n)
+                manual_dst_paths.RemoveRange(manual_dst_paths.Count - n, n)
+                added_files.RemoveAt(added_files.Count - 1)
+                new_manual_ressource.Files(selected_templates(cpt_add_template)) = New List(Of gen2FileInfo)
+                phase -= 2
+                NextTemplatePage()
+
+            Case -300 'editing a resource: back to the resource list
+                phase = -100
+                grpPageEditResources.Visible = False
+                InitializeManageResourcesPage()
+
+            Case Else
+                Form7_Load(sender, e)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Saves the generator's data (data.dat) and ends the wizard in phase 0, so that closing keeps
+    ''' the files it copied. Callers have already written pictures, gradients.png and deletions.
+    ''' </summary>
+    Private Sub SaveAllChanges()
+        Versioning_Data.SaveGeneratorData()
+        phase = 0
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The default-MV page's path check, as Form2's CheckPathValidity: the folder holding
+    ''' gradients.png is taken for the MV Generator folder, and Begin Importation is enabled.
+    ''' </summary>
+    Private Sub CheckGeneratorPathValidity()
+        Dim templateFolderPath As String = txtPageDefaultMVPath.Text
+        Dim validity As Boolean = False
+
+        If IO.Directory.Exists(templateFolderPath) Then
+            If Microsoft.VisualBasic.Right(templateFolderPath, 1) <> "\" Then
+                templateFolderPath += "\"
+            End If
+            If IO.File.Exists(templateFolderPath + "gradients.png") Then
+                validity = True
+            End If
+        End If
+
+        btnPageDefaultMVBeginImport.Enabled = validity
+        If validity Then
+            lblPageDefaultMVImportStatus.Text = ""
+        Else
+            lblPageDefaultMVImportStatus.Text = "Please select the MV Generator folder to import the resources."
+        End If
+        pBarPageDefaultMV.Visible = False
+    End Sub
+
+    Private Sub btnPageDefaultMVBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPageDefaultMVBrowse.Click
+        Dim dgPath As New FolderBrowserDialog()
+        dgPath.ShowNewFolderButton = False
+        dgPath.Description = "Select the Generator folder of RPG Maker MV installation"
+        If dgPath.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtPageDefaultMVPath.Text = dgPath.SelectedPath
+        End If
+    End Sub
+
+    Private Sub txtPageDefaultMVPath_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPageDefaultMVPath.TextChanged
+        CheckGeneratorPathValidity()
+    End Sub
+
+    ''' <summary>
+    ''' Imports the MV Generator folder into Resources\ with the importer Form2 uses for its own
+    ''' folder; then Next (phase 2) saves and closes.
+    ''' </summary>
+    Private Sub btnPageDefaultMVBeginImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPageDefaultMVBeginImport.Click
+        If Form2.ImportDefaultMV(txtPageDefaultMVPath.Text, My.Application.Info.DirectoryPath & "\Resources\", pBarPageDefaultMV, lblPageDefaultMVImportStatus) Then
+            phase = 2
+            btnPageDefaultMVBeginImport.Enabled = False
+            btnNext.Text = "|| Done ||"
+            btnNext.Enabled = True
         End If
     End Sub
 End Class

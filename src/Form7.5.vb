@@ -156,6 +156,103 @@ Partial Public Class Form7
     End Function
 
     ''' <summary>
+    ''' The rectangle around the templates, from the smallest X and Y to the largest right and
+    ''' bottom edges, as the main window's preview takes it. With withPositions the viable
+    ''' positions of the new template count too, so a panel drawing them scales to hold them all.
+    ''' </summary>
+    Private Function GetTemplatesDimension(withPositions As Boolean) As Rectangle
+        Dim areas As New List(Of Rectangle)
+        For Each t In myTemplates
+            areas.Add(t.Dimension)
+        Next
+        If withPositions Then areas.AddRange(total_viable_positions)
+
+        Dim MinX As Integer = Integer.MaxValue
+        Dim MinY As Integer = Integer.MaxValue
+        Dim MaxX As Integer = 0
+        Dim MaxY As Integer = 0
+        For Each r In areas
+            MinX = Math.Min(MinX, r.X)
+            MinY = Math.Min(MinY, r.Y)
+            MaxX = Math.Max(MaxX, r.X + r.Width)
+            MaxY = Math.Max(MaxY, r.Y + r.Height)
+        Next
+
+        Return New Rectangle(MinX, MinY, MaxX - MinX, MaxY - MinY)
+    End Function
+
+    ''' <summary>
+    ''' Draws the templates (grey) and one label per viable position of the new template (blue, the
+    ''' chosen one magenta and in front) in pnlTemplates, scaled as DrawEditTemplates does. A
+    ''' position label's Tag is its number from 1, which lblTemplatePos_Click reads.
+    ''' </summary>
+    Private Sub UpdateTemplatePanel()
+        pnlTemplates.Controls.Clear()
+
+        Dim totalDimension As Rectangle = GetTemplatesDimension(True)
+        ' With no template and a size box still empty there is nothing to scale.
+        If totalDimension.Width <= 0 Or totalDimension.Height <= 0 Then Exit Sub
+        Dim Ratio_X As Double = pnlTemplates.Width / totalDimension.Width
+        Dim Ratio_Y As Double = pnlTemplates.Height / totalDimension.Height
+
+        Dim areas As New List(Of Rectangle)
+        For Each templ In myTemplates
+            areas.Add(templ.Dimension)
+        Next
+        areas.AddRange(total_viable_positions)
+
+        Dim chosen As Label = Nothing
+        For n As Integer = 1 To areas.Count
+            Dim area As Rectangle = areas(n - 1)
+            Dim lbl As New Label
+            lbl.BorderStyle = BorderStyle.FixedSingle
+            lbl.Location = New Point(Int((area.X - totalDimension.X) * Ratio_X), Int((area.Y - totalDimension.Y) * Ratio_Y))
+            lbl.Size = New Size(Int(area.Width * Ratio_X), Int(area.Height * Ratio_Y))
+            lbl.Parent = pnlTemplates
+            If n <= myTemplates.Count Then
+                lbl.Text = myTemplates(n - 1).Name & " (" & myTemplates(n - 1).Key & ")"
+                lbl.Tag = 0
+                lbl.BackColor = Color.FromArgb(64, 128, 128, 128)
+            Else
+                Dim pos As Integer = n - myTemplates.Count
+                lbl.Text = pos.ToString
+                lbl.Tag = pos
+                lbl.BackColor = Color.FromArgb(64, 0, 0, 255)
+                If pos = template_chosen_pos Then
+                    lbl.BackColor = Color.FromArgb(64, 255, 0, 255)
+                    chosen = lbl
+                End If
+                lbl.BringToFront()
+                AddHandler lbl.Click, AddressOf lblTemplatePos_Click
+            End If
+        Next
+        If chosen IsNot Nothing Then chosen.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' Starts a new template (phase 100): a fresh new_template with its list of priorities, and
+    ''' empty boxes that the user fills; their handlers check the data and place the template.
+    ''' </summary>
+    Private Sub InitializeTemplatePage()
+        new_template = New gen2Template
+        new_template.Priorities = New List(Of String)
+        txtTemplateName.Text = ""
+        txtTemplateKey.Text = ""
+        txtTemplateWidth.Text = ""
+        txtTemplateHeight.Text = ""
+        txtTemplateElemX.Text = ""
+        txtTemplateElemY.Text = ""
+        ' The fresh template colours by subfiles (mask colour IDs), the enumeration's first value.
+        optTemplateColorFiles.Checked = True
+        CheckTemplateData()
+        AutoSetTemplate(0, 0)
+
+        grpPageNewTemplate.Visible = True
+        grpPageStart.Visible = False
+        btnBack.Enabled = True
+    End Sub
+
+    ''' <summary>
     ''' The comparisons are strict, so rectangles that only share an edge do not overlap. For
     ''' example, src X = 0, Width = 32 gives Right = 32, and dest X = 32 fails 32 &gt; 32. This is
     ''' why the side-by-side spots tested below count as free.
@@ -206,20 +303,20 @@ Partial Public Class Form7
         'check elements per sheet
         If Val(txtTemplateElemX.Text) = 0 Then
             txtTemplateElemX.ForeColor = Color.Red
-            txtTemplateElemX.ForeColor = Color.Red
+            Label17.ForeColor = Color.Red
             'faulty state, red warning, disable next buttons
             state = False
         Else
             txtTemplateElemX.ForeColor = SystemColors.ControlText
-            txtTemplateElemX.ForeColor = SystemColors.ControlText
+            Label17.ForeColor = SystemColors.ControlText
         End If
+        ' Label17 is shared by both boxes: a valid Y leaves it as the X check set it.
         If Val(txtTemplateElemY.Text) = 0 Then
             txtTemplateElemY.ForeColor = Color.Red
-            txtTemplateElemY.ForeColor = Color.Red
+            Label17.ForeColor = Color.Red
             'faulty state, red warning, disable next buttons
             state = False
         Else
-            txtTemplateElemY.ForeColor = SystemColors.ControlText
             txtTemplateElemY.ForeColor = SystemColors.ControlText
         End If
         'name must be set
@@ -348,6 +445,7 @@ Partial Public Class Form7
 
         If myTemplates.Count > 0 Then
             'combo boxes
+            cmbTemplateCurrent.Items.Clear()
             For Each t In myTemplates
                 cmbTemplateCurrent.Items.Add(t.Name & " (" & t.Key & ")")
             Next

@@ -466,8 +466,8 @@ Partial Public Class Form7
                     Next
                     If Not maskfound Then
                         myMasksColors.Add(msk)
-                        newressource.MaskColors.Add(myMasks.Count - 1)
-                        maskcolortranslator.Add(myMasks.Count - 1, buffer.MaskColorsID(maskindex).ToString)
+                        newressource.MaskColors.Add(myMasksColors.Count - 1)
+                        maskcolortranslator.Add(myMasksColors.Count - 1, buffer.MaskColorsID(maskindex).ToString)
                     End If
                     maskindex += 1
                 Next
@@ -501,14 +501,16 @@ Partial Public Class Form7
 
                 'Files
                 ReDim newressource.Files(myTemplates.Count - 1)
-                ' Package file blocks are read by position i-1 and stored at the translated local
+                ' The package's file blocks follow its own templates: the i-th ticked template's
+                ' block is read at its package index k and stored at the translated local
                 ' template index.
                 For i As Integer = 1 To indextranslationtable.Count
+                    Dim k As Integer = CInt(chkImportRXGETemplates.CheckedIndices(i - 1))
                     newressource.Files(indextranslationtable(i - 1)) = New List(Of gen2FileInfo)
-                    For z As Integer = 1 To buffer.Files(i - 1).Count
+                    For z As Integer = 1 To buffer.Files(k).Count
                         With buffer
                             Dim newfileinfo As gen2FileInfo
-                            Dim fileinfo As gen2FileInfo = .Files(i - 1)(z - 1)
+                            Dim fileinfo As gen2FileInfo = .Files(k)(z - 1)
 
                             newfileinfo.hasMaskFile = fileinfo.hasMaskFile
                             ' -1 means no mask, and IDs that are not in the translator also fall
@@ -527,21 +529,21 @@ Partial Public Class Form7
                             ' exist locally.
                             If Not myParts(partindex).Subparts.Contains(fileinfo.SubPart) Then myParts(partindex).Subparts.Add(fileinfo.SubPart)
                             'Files Image importation
-                            If buffer.Pics(i - 1)(z - 1) IsNot Nothing Then
+                            If buffer.Pics(k)(z - 1) IsNot Nothing Then
                                 Dim basepath As String = My.Application.Info.DirectoryPath & "\Resources\" & catname & "_" & resourcename & "_" & fileinfo.Name + ".png"
                                 If IsInResourcesFolder(basepath) Then
                                     If IO.File.Exists(basepath) Then IO.File.Delete(basepath)
-                                    SaveImageToStream(buffer.Pics(i - 1)(z - 1), basepath)
+                                    SaveImageToStream(buffer.Pics(k)(z - 1), basepath)
                                     new_copied_files.Add(basepath)
                                 End If
                             End If
 
                             'Files Mask Image importation
-                            If buffer.MaskPics(i - 1)(z - 1) IsNot Nothing Then
+                            If buffer.MaskPics(k)(z - 1) IsNot Nothing Then
                                 Dim basepath As String = My.Application.Info.DirectoryPath & "\Resources\" & catname & "_" & resourcename & "_" & fileinfo.Name + "_c.png"
                                 If IsInResourcesFolder(basepath) Then
                                     If IO.File.Exists(basepath) Then IO.File.Delete(basepath)
-                                    SaveImageToStream(buffer.MaskPics(i - 1)(z - 1), basepath)
+                                    SaveImageToStream(buffer.MaskPics(k)(z - 1), basepath)
                                     new_copied_files.Add(basepath)
                                 End If
                             End If
