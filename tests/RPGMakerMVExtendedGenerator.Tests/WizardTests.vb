@@ -1,0 +1,142 @@
+Imports System.Reflection
+Imports RPG_Maker_MV_Extended_Generator
+
+''' <summary>
+''' The assets wizard (Form7) in Advanced mode, opened from the main window's "Import/Export
+''' assets..." and driven through its pages.
+''' </summary>
+Public Class WizardTests
+
+    ''' <summary>
+    ''' Opens the wizard from the main window and runs body on it; more answers the dialogs that
+    ''' body opens, in order. A failure inside the wizard is thrown here.
+    ''' </summary>
+    Private Shared Sub Wizard(w As Form6, body As Action(Of Form7), ParamArray more() As Object)
+        Dim failure As Exception = Nothing
+        Ui.Answer(New Action(Of Form)(Sub(f)
+                                          Try
+                                              body(CType(f, Form7))
+                                          Catch ex As Exception
+                                              failure = ex
+                                              f.Dispose()
+                                          End Try
+                                      End Sub))
+        Ui.Answer(more)
+        w.mnuImportResources.PerformClick()
+        If failure IsNot Nothing Then Throw New Exception("The wizard failed", failure)
+    End Sub
+
+    ''' <summary>A fresh folder in Advanced mode, with the sample imported through the wizard.</summary>
+    Private Shared Function Imported() As Form6
+        FreshFolder()
+        Dim w = MainWindow()
+        w.Show()
+        w.mnuModeAdvanced.PerformClick()
+        Dim folder = GeneratorFolder()
+        Wizard(w, Sub(f)
+                      f.optImportDefault.Checked = True
+                      f.btnNext.PerformClick()
+                      f.btnBack.PerformClick()
+                      Assert.True(f.grpPageStart.Visible)
+                      f.btnNext.PerformClick()
+                      Assert.False(f.btnPageDefaultMVBeginImport.Enabled)
+                      f.txtPageDefaultMVPath.Text = folder
+                      f.btnPageDefaultMVBeginImport.PerformClick()
+                      f.btnNext.PerformClick()
+                  End Sub)
+        Return w
+    End Function
+
+    ''' <summary>Loads the Advanced data again from disk, as a restart in Advanced mode does.</summary>
+    Private Shared Sub Restart(w As Form6)
+        EmptyGeneratorData()
+        w.mnuModeAdvanced.PerformClick()
+    End Sub
+
+    Private Shared Function Resource(category As String, name As String) As gen2Resource
+        Return myResources.First(Function(r) r.Category = category And r.Name = name)
+    End Function
+
+    <Fact>
+    Public Sub ImportsTheDefaultMVAssetsIntoResources()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Assert.True(w.grpGenerator.Visible)
+                   Assert.Equal({"Male", "Female", "Kid"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                   Assert.True(File.Exists(Path.Combine(MyPath, "Resources", "Male_Kadokawa_Body_p02_TV_Body.png")))
+                   Assert.False(File.Exists(Path.Combine(MyPath, "Resources_mv", "data_mv.dat")))
+                   Assert.Equal(5, myResources.Count)
+                   Restart(w)
+                   Assert.Equal(5, myResources.Count)
+                   Assert.Equal(3, w.lstElements.Items.Count)
+               End Sub)
+    End Sub
+
+    ''' <summary>Clicks a label, as the user does on the template panels.</summary>
+    Private Shared Sub ClickLabel(l As Label)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub AddsATemplateWithItsPlacePartsAndCategories()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim place As Point
+                   Wizard(w, Sub(f)
+                                 f.optNewTemplate.Checked = True
+                                 f.btnNext.PerformClick()
+                                 Assert.Equal(Color.Red, f.Label17.ForeColor)
+                                 f.txtTemplateName.Text = "Hat"
+                                 f.txtTemplateKey.Text = "TV"
+                                 f.txtTemplateWidth.Text = "48"
+                                 f.txtTemplateHeight.Text = "48"
+                                 f.txtTemplateElemX.Text = "2"
+                                 f.txtTemplateElemY.Text = "1"
+                                 Assert.False(f.btnNext.Enabled)
+                                 f.txtTemplateKey.Text = "HT"
+                                 Assert.True(f.btnNext.Enabled)
+                                 ' The four templates and the numbered places beside them.
+                                 Dim labels = f.pnlTemplates.Controls.OfType(Of Label)().ToList()
+                                 Assert.True(labels.Count > 5)
+                                 ClickLabel(labels.First(Function(l) Val(l.Tag) = 2))
+                                 place = New Point(CInt(f.txtTemplateX.Text), CInt(f.txtTemplateY.Text))
+                                 f.btnNext.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 Assert.True(f.grpPageNewTemplate.Visible)
+                                 f.btnNext.PerformClick()
+                                 Assert.Equal(4, f.cmbTemplateCurrent.Items.Count)
+                                 f.cmbTemplateNewPartName.SelectedIndex = -1
+                                 f.cmbTemplateNewPartName.Text = "Hat"
+                                 f.txtTemplateNewPartSubparts.Text = "Hat1"
+                                 f.btnTemplateAddPart.PerformClick()
+                                 f.lstTemplateAvailableSubParts.SelectedItem = "Hat1"
+                                 f.btnTemplatePriorityAddSubpart.PerformClick()
+                                 f.lstTemplateAvailableSubParts.SelectedItem = "Body"
+                                 f.btnTemplatePriorityAddSubpart.PerformClick()
+                                 f.btnTemplatePriorityUpSubPart.PerformClick()
+                                 f.btnNext.PerformClick()
+                                 f.lstTemplateCategories.SelectedIndex = 0
+                                 Dim hat = f.lstTemplateParts.Items.IndexOf("Hat")
+                                 f.lstTemplateParts.SetItemChecked(hat, True)
+                                 f.lstTemplateParts.SelectedIndex = hat
+                                 f.btnNext.PerformClick()
+                                 Assert.Contains("Key : HT", f.lblTemplateSummaryData.Text)
+                                 f.btnNext.PerformClick()
+                             End Sub)
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Dim t = myTemplates.Last()
+                       Assert.Equal("HT", t.Key)
+                       Assert.Equal(New Rectangle(place, New Size(48, 48)), t.Dimension)
+                       Assert.Equal(New Point(2, 1), t.ElementsPerSheet)
+                       Assert.Equal({"Body", "Hat1"}, t.Priorities.ToArray())
+                       Assert.True(myResources.All(Function(r) r.Files.Count >= 5))
+                       w.lstCategory.SelectedIndex = 1
+                       w.lstCategory.SelectedIndex = 0
+                       Assert.Contains("Hat", w.lstParts.Items.Cast(Of String))
+                       Assert.DoesNotContain(myParts.FindIndex(Function(p) p.Name = "Hat"), myCategories(1).Parts)
+                   Next
+               End Sub)
+    End Sub
+
+End Class
