@@ -13,14 +13,16 @@ Public Class WizardTests
     ''' </summary>
     Private Shared Sub Wizard(w As Form6, body As Action(Of Form7), ParamArray more() As Object)
         Dim failure As Exception = Nothing
-        Ui.Answer(New Action(Of Form)(Sub(f)
-                                          Try
-                                              body(CType(f, Form7))
-                                          Catch ex As Exception
-                                              failure = ex
-                                              f.Dispose()
-                                          End Try
-                                      End Sub))
+        ' The body runs from the wizard's own message loop, not from the answering timer, so the
+        ' timer answers the dialogs the body opens.
+        Ui.Answer(New Action(Of Form)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                             Try
+                                                                                 body(CType(f, Form7))
+                                                                             Catch ex As Exception
+                                                                                 failure = ex
+                                                                                 f.Dispose()
+                                                                             End Try
+                                                                         End Sub))))
         Ui.Answer(more)
         w.mnuImportResources.PerformClick()
         If failure IsNot Nothing Then Throw New Exception("The wizard failed", failure)
@@ -135,6 +137,138 @@ Public Class WizardTests
                        w.lstCategory.SelectedIndex = 0
                        Assert.Contains("Hat", w.lstParts.Items.Cast(Of String))
                        Assert.DoesNotContain(myParts.FindIndex(Function(p) p.Name = "Hat"), myCategories(1).Parts)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditsAndDeletesTemplates()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim faceFile = Path.Combine(MyPath, "Resources", "Male_Kadokawa_Body_p01_FG_Body_1.png")
+                   Assert.True(File.Exists(faceFile))
+                   Wizard(w, Sub(f)
+                                 f.optManageTemplates.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.lstManageTemplateList.SelectedIndex = 1
+                                 f.txtManageTemplateName.Text = "Walk"
+                                 f.txtManageTemplateElemX.Text = "3"
+                                 f.txtManageTemplatePosY.Text = "100"
+                                 Assert.False(f.btnNext.Enabled)
+                                 f.txtManageTemplatePosY.Text = "144"
+                                 f.btnManageTemplateEdit.PerformClick()
+                                 f.lstTemplateSubParts.SelectedIndex = 1
+                                 f.btnTemplatePriorityUpSubPart.PerformClick()
+                                 f.btnNext.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 Assert.True(f.grpPageTemplateParts.Visible)
+                                 f.btnNext.PerformClick()
+                                 f.btnNext.PerformClick()
+                                 Assert.True(f.grpPageManageTemplates.Visible)
+                                 f.lstManageTemplateList.SelectedIndex = 0
+                                 f.btnManageTemplateDelete.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, DialogResult.Yes)
+                   Assert.False(File.Exists(faceFile))
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Assert.Equal({"TV", "TVD", "SV"}, myTemplates.Select(Function(t) t.Key).ToArray())
+                       Assert.Equal("Walk", myTemplates(0).Name)
+                       Assert.Equal(3, myTemplates(0).ElementsPerSheet.X)
+                       Assert.Equal({"Cloak2", "Wing2"}, myTemplates(0).Priorities.Take(2).ToArray())
+                       ' The resource's file lists follow the templates that are left.
+                       Assert.Equal("TV_Body", Resource("Male", "Kadokawa_Body_p01").Files(0).Single().Name)
+                       Assert.True(w.grpGenerator.Visible)
+                   Next
+               End Sub)
+    End Sub
+
+    ''' <summary>Answers a colour dialog with this colour.</summary>
+    Private Shared Function PickColour(c As Color) As Action(Of Form)
+        Return Sub(d)
+                   Dim owner = d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   CType(owner.GetValue(d), ColorDialog).Color = c
+                   d.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub EditsMaskColoursAndGradients()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim yellow = Path.Combine(Scratch(), "yellow.png")
+                   Using bmp As New Bitmap(256, 4), g = Graphics.FromImage(bmp), fs As New FileStream(yellow, FileMode.Create)
+                       g.Clear(Color.Yellow)
+                       bmp.Save(fs, Imaging.ImageFormat.Png)
+                   End Using
+                   Dim masks = myMasksColors.Count
+                   Wizard(w, Sub(f)
+                                 f.optColors.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnColorsAddNewMask.PerformClick()
+                                 f.txtColorsMaskName.Text = "Cape"
+                                 f.chkColorsApplyMask.Checked = True
+                                 f.btnColorChangeMask.PerformClick()
+                                 f.btnColorChangeGradient.PerformClick()
+                                 f.btnColorAddGradient.PerformClick()
+                                 f.btnColorBrowseGradient.PerformClick()
+                                 f.lstColorsGradients.SelectedIndices.Clear()
+                                 f.lstColorsGradients.Items(0).Selected = True
+                                 f.btnColorGradientDown.PerformClick()
+                                 f.lstColorsGradients.SelectedIndices.Clear()
+                                 f.lstColorsGradients.Items(3).Selected = True
+                                 f.btnColorRemoveGradient.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, PickColour(Color.FromArgb(10, 20, 30)), PickColour(Color.Green), yellow)
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Dim cape = myMasksColors.Last()
+                       Assert.Equal(masks + 1, myMasksColors.Count)
+                       Assert.Equal("Cape", cape.Name)
+                       Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), cape.RGB.ToArgb())
+                       Assert.True(cape.AffectAll)
+                       Assert.Equal(4, w.lstGradients.Items.Count)
+                       ' Blue, red, then the green one made here, drawn from its first column.
+                       Assert.Equal(Color.Blue.ToArgb(), myColors(0).GetPixel(255, 0).ToArgb())
+                       Assert.Equal(Color.Red.ToArgb(), myColors(1).GetPixel(255, 0).ToArgb())
+                       Assert.Equal(255, myColors(2).GetPixel(0, 0).A)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DiscardsThenEditsCategories()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Wizard(w, Sub(f)
+                                 f.optManageCategories.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnManageAddCategory.PerformClick()
+                                 f.btnClose.PerformClick()
+                             End Sub, DialogResult.Yes)
+                   Assert.Contains("Discard all changes ?", Ui.Messages.Last())
+                   Assert.Equal(3, myCategories.Count)
+                   Wizard(w, Sub(f)
+                                 Assert.True(f.grpPageStart.Visible)
+                                 f.optManageCategories.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnManageAddCategory.PerformClick()
+                                 f.txtManageCategoryName.Text = "Male"
+                                 Assert.False(f.btnNext.Enabled)
+                                 f.txtManageCategoryName.Text = "Elf"
+                                 f.lstManageParts.SetItemChecked(1, True)
+                                 f.lstManageParts.SetItemChecked(0, False)
+                                 f.lstManageParts.SelectedIndex = 1
+                                 f.btnManageDuplicateCategory.PerformClick()
+                                 f.lstManageCategories.SelectedIndex = 1
+                                 f.btnManageRemoveCategory.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub)
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Assert.Equal({"Male", "Kid", "Elf", "Category1"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                       w.lstCategory.SelectedIndex = 3
+                       Assert.Equal({"Face"}, w.lstParts.Items.Cast(Of String).ToArray())
                    Next
                End Sub)
     End Sub
