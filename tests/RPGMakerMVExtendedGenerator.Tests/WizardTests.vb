@@ -273,4 +273,208 @@ Public Class WizardTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ExportsAPackageAndAddsItsResources()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim rxge = Path.Combine(Scratch(), "pack.rxge")
+                   Wizard(w, Sub(f)
+                                 f.optExportResourcesTemplates.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnExportSelectNone.PerformClick()
+                                 f.chkExportResources.SetItemChecked(f.chkExportResources.Items.IndexOf("Male - Kadokawa_Body_p01"), True)
+                                 f.btnExport.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, rxge, DialogResult.OK)
+                   Assert.True(File.Exists(rxge))
+                   ' The generator's skin colour changes, so the package brings one it does not have.
+                   Wizard(w, Sub(f)
+                                 f.optColors.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnColorChangeMask.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, PickColour(Color.FromArgb(1, 2, 3)))
+                   Wizard(w, Sub(f)
+                                 f.btnNext.PerformClick()
+                                 f.optImportRXGE.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnImportRXGESelectFile.PerformClick()
+                                 ' Without TVD, the package's SV files come after a template left out.
+                                 f.chkImportRXGETemplates.SetItemChecked(2, False)
+                                 f.btnImportRXGEStart.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, rxge, DialogResult.OK)
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Dim r = Resource("Male", "Kadokawa_Body_p01-1")
+                       Dim skin = myMasksColors.Count - 1
+                       Assert.Equal(Sample.Skin.ToArgb(), myMasksColors(skin).RGB.ToArgb())
+                       Assert.Equal({skin}, r.MaskColors.ToArray())
+                       Assert.Equal(skin, r.Files(0).Single().MaskID)
+                       Assert.Empty(r.Files(2))
+                       Assert.Equal("SV_body", r.Files(3).Single().Name)
+                       Assert.True(File.Exists(Path.Combine(MyPath, "Resources", "Male_Kadokawa_Body_p01-1_SV_body.png")))
+                       w.lstCategory.SelectedIndex = 0
+                       Assert.Equal(4, w.lstElements.Items.Count)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddsResourcesFromAFolder()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim folder = GeneratorFolder()
+                   Dim name = Path.GetFileName(folder)
+                   Wizard(w, Sub(f)
+                                 f.btnNext.PerformClick()
+                                 f.optImportFolder.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 Assert.True(f.grpPageAddNewResources.Visible)
+                                 f.btnNext.PerformClick()
+                                 f.txtImportDirFolder.Text = folder
+                                 Assert.False(f.btnImportDirStart.Enabled)
+                                 f.txtImportDirCredits.Text = "Me"
+                                 f.btnImportDirStart.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, DialogResult.OK)
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Assert.Equal(10, myResources.Count)
+                       Dim r = Resource("Male", name & "_Body_p01")
+                       Assert.Equal("Me", r.Credits)
+                       Assert.True(r.hasIcon)
+                       Assert.True(File.Exists(Path.Combine(MyPath, "Resources", "Male_" & name & "_Body_p01_TV_Body_c.png")))
+                       w.lstCategory.SelectedIndex = 0
+                       Assert.Equal(5, w.lstElements.Items.Count)
+                   Next
+               End Sub)
+    End Sub
+
+    ''' <summary>A control the wizard built on one of its pages, by name.</summary>
+    Private Shared Function Find(f As Form7, name As String) As Control
+        Return f.Controls.Find(name, True).Single()
+    End Function
+
+    <Fact>
+    Public Sub AddsAResourceByHand()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim dir = Scratch()
+                   Dim pic = Function(file As String, width As Integer, height As Integer, fill As Color) As String
+                                 Picture(Path.Combine(dir, file), width, height, fill)
+                                 Return Path.Combine(dir, file)
+                             End Function
+                   Dim icon = pic("icon.png", 64, 64, Color.Gray)
+                   Dim face = pic("face.png", 144, 144, Color.Gray)
+                   ' The face page: one file, tinted by the first mask colour.
+                   Dim faceFile = Sub(f As Form7)
+                                      CType(Find(f, "btnAddFile_Body"), Button).PerformClick()
+                                      CType(Find(f, "btnPicImport_Body_1"), Button).PerformClick()
+                                      CType(Find(f, "lsvMask_Body_1"), ListView).Items(1).Selected = True
+                                  End Sub
+                   Wizard(w, Sub(f)
+                                 f.btnNext.PerformClick()
+                                 f.optManuallyAddResources.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.chkAddManualTemplates.SetItemChecked(2, False)
+                                 f.chkAddManualTemplates.SetItemChecked(3, False)
+                                 f.btnAddManualImportIcon.PerformClick()
+                                 f.txtAddManualCredits.Text = "Me"
+                                 f.txtAddManualResourceName.Text = "Knight"
+                                 f.btnNext.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 Assert.True(f.grpPageAddManualResources.Visible)
+                                 f.btnNext.PerformClick()
+                                 faceFile(f)
+                                 f.btnNext.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 faceFile(f)
+                                 f.btnNext.PerformClick()
+                                 Assert.False(f.btnNext.Enabled)
+                                 CType(Find(f, "btnPicNormalImport_Body"), Button).PerformClick()
+                                 CType(Find(f, "btnPicMaskImport_Body"), Button).PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, icon, face, face, pic("tv.png", 144, 192, Color.Gray), pic("tv_c.png", 144, 192, Sample.Skin))
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Dim r = Resource("Male", "Knight")
+                       Assert.Equal("Me", r.Credits)
+                       Assert.Equal("Body", r.Part)
+                       Assert.Equal({0}, r.MaskColors.ToArray())
+                       Assert.Equal(0, r.Files(0).Single().MaskID)
+                       Assert.Equal("TV_Body_1", r.Files(1).Single().Name)
+                       For Each file In {"icon", "FG_Body_1", "TV_Body_1", "TV_Body_1_c"}
+                           Assert.True(IO.File.Exists(Path.Combine(MyPath, "Resources", "Male_Knight_" & file & ".png")), file)
+                       Next
+                       w.lstCategory.SelectedIndex = 0
+                       Assert.Equal(4, w.lstElements.Items.Count)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditsOrdersAndDeletesResources()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim dir = Scratch()
+                   Picture(Path.Combine(dir, "icon.png"), 64, 64, Color.Green)
+                   Picture(Path.Combine(dir, "face.png"), 144, 144, Color.Green)
+                   Picture(Path.Combine(dir, "tv_c.png"), 144, 192, Sample.Hair)
+                   Dim names = myResources.Select(Function(r) r.Category & "_" & r.Name).ToList()
+                   Dim pick = Sub(f As Form7, picked As Integer())
+                                    f.lsvResourceList.SelectedIndices.Clear()
+                                    For Each row In picked
+                                        f.lsvResourceList.Items(row).Selected = True
+                                    Next
+                                End Sub
+                   Dim body = names.IndexOf("Male_Kadokawa_Body_p01")
+                   Dim rows As Integer() = Nothing
+                   Wizard(w, Sub(f)
+                                 f.optManageResources.Checked = True
+                                 f.btnNext.PerformClick()
+                                 pick(f, {1})
+                                 f.btnManageResourceUp.PerformClick()
+                                 body = {1, 0, body}(Math.Min(body, 2))
+                                 rows = If(body = 0 Or body = 2, {1, 3}, {0, 2})
+                                 pick(f, {body})
+                                 f.btnManageResourcesEdit.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 Assert.True(f.grpManageResources.Visible)
+                                 pick(f, {body})
+                                 f.btnManageResourcesEdit.PerformClick()
+                                 f.btnEditResourceImportIcon.PerformClick()
+                                 CType(Find(f, "lsvMask_Body_1"), ListView).Items(2).Selected = True
+                                 CType(Find(f, "btnAddFile_Body"), Button).PerformClick()
+                                 CType(Find(f, "lsvMask_Body_2"), ListView).Items(1).Selected = True
+                                 CType(Find(f, "btnPicImport_Body_2"), Button).PerformClick()
+                                 f.lstEditResourceTemplates.SelectedIndex = 1
+                                 CType(Find(f, "btnPicMaskImport_Body"), Button).PerformClick()
+                                 f.btnNext.PerformClick()
+                                 ' Two rows apart, not the one edited: the row between them stays.
+                                 pick(f, rows)
+                                 f.btnManageResourceDelete.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, Path.Combine(dir, "icon.png"), Path.Combine(dir, "face.png"), Path.Combine(dir, "tv_c.png"))
+                   Dim moved = {names(1), names(0)}.Concat(names.Skip(2)).ToList()
+                   Dim deleted = {moved(rows(0)), moved(rows(1))}
+                   Dim kept = moved.Except(deleted).ToList()
+                   Dim pixel = Function(file As String) CType(GetImageFromStream(MyPath & "Resources\Male_Kadokawa_Body_p01_" & file & ".png"), Bitmap).GetPixel(30, 30).ToArgb()
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       Assert.Equal(kept, myResources.Select(Function(x) x.Category & "_" & x.Name).ToList())
+                       For Each d In deleted
+                           Assert.Empty(Directory.GetFiles(MyPath & "Resources", d & "_*").Where(Function(p) Not p.EndsWith("_icon.png")))
+                       Next
+                       Dim r = Resource("Male", "Kadokawa_Body_p01")
+                       Assert.Equal({1, 0}, r.Files(0).Select(Function(fi) fi.MaskID).ToArray())
+                       Assert.Equal({0, 1, 2}, r.MaskColors.OrderBy(Function(m) m).ToArray())
+                       Assert.Equal(Color.Green.ToArgb(), pixel("icon"))
+                       Assert.Equal(Color.Green.ToArgb(), pixel("FG_Body_2"))
+                       Assert.Equal(Sample.Hair.ToArgb(), pixel("TV_Body_c"))
+                   Next
+               End Sub)
+    End Sub
+
 End Class
