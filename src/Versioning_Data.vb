@@ -307,12 +307,11 @@ Module Versioning_Data
     ''' AffectAll, and resource credits.
     ''' </summary>
     Public Sub LoadData_0_06()
-        Dim fs As System.IO.FileStream
-        fs = New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources\gradients.png", IO.FileMode.Open)
-        Dim img As Image = Image.FromStream(fs)
-        fs.Close()
+        ' A generator whose data the wizard saved before it had any gradient has no gradients.png:
+        ' it loads with none.
+        Dim img As Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\gradients.png")
 
-        Dim GradientCount As Integer = Int(img.Height / 4)
+        Dim GradientCount As Integer = If(img Is Nothing, 0, Int(img.Height / 4))
 
         myColors = New List(Of Bitmap)
         For i As Integer = 1 To GradientCount

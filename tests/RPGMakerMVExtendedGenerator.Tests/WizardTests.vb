@@ -142,6 +142,33 @@ Public Class WizardTests
     End Sub
 
     <Fact>
+    Public Sub AddsTheFirstTemplateOfAnEmptyGenerator()
+        Ui.Run(Sub()
+                   FreshFolder()
+                   Dim w = MainWindow()
+                   w.Show()
+                   w.mnuModeAdvanced.PerformClick()
+                   Wizard(w, Sub(f)
+                                 f.optNewTemplate.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.txtTemplateName.Text = "Card"
+                                 f.txtTemplateKey.Text = "CD"
+                                 f.txtTemplateWidth.Text = "32"
+                                 f.txtTemplateHeight.Text = "48"
+                                 f.txtTemplateElemX.Text = "1"
+                                 f.txtTemplateElemY.Text = "1"
+                                 Assert.Single(f.pnlTemplates.Controls)
+                                 f.btnNext.PerformClick()
+                                 f.btnNext.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub)
+                   Restart(w)
+                   Assert.Equal(New Rectangle(0, 0, 32, 48), myTemplates.Single().Dimension)
+                   Assert.Empty(myColors)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EditsAndDeletesTemplates()
         Ui.Run(Sub()
                    Dim w = Imported()
@@ -333,6 +360,8 @@ Public Class WizardTests
                                  f.btnBack.PerformClick()
                                  Assert.True(f.grpPageAddNewResources.Visible)
                                  f.btnNext.PerformClick()
+                                 ' Typed by hand, the folder's path starts with the root.
+                                 f.txtImportDirFolder.Text = "/"
                                  f.txtImportDirFolder.Text = folder
                                  Assert.False(f.btnImportDirStart.Enabled)
                                  f.txtImportDirCredits.Text = "Me"
