@@ -870,7 +870,8 @@ Module Module1
     Public Function CheckImportDirValidity(path As String) As Boolean
         Dim result As Boolean = False
         If Directory.Exists(path) Then
-            If Right(path, 1) <> "\" Then path &= "\"
+            ' A path already ending with "/" (the root "/" under Mono) takes no "\": "/\" is no folder.
+            If Right(path, 1) <> "\" And Right(path, 1) <> "/" Then path &= "\"
 
             Dim part As String
 
