@@ -170,6 +170,13 @@ Partial Public Class Form7
                 InitializeTemplateManagePage()
 
             Case 200 'Edit colors (update file)
+                ' With no gradient left there is no strip to write: gradients.png goes, and the
+                ' generator loads with none.
+                If myColors.Count = 0 Then
+                    SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\gradients.png")
+                    SaveAllChanges()
+                    Exit Sub
+                End If
                 ' Each colour is a 256x4 strip stacked top to bottom. For example, 5 colours give
                 ' a 256x20 palette. The height depends on myColors holding at least one entry.
                 Dim palette_image As Image = New Bitmap(256, myColors.Count * 4)

@@ -162,8 +162,16 @@ Public Class WizardTests
                                  f.btnNext.PerformClick()
                                  f.btnNext.PerformClick()
                              End Sub)
+                   ' Its colours page, still without gradients, saves too.
+                   Wizard(w, Sub(f)
+                                 f.optColors.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnColorsAddNewMask.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub)
                    Restart(w)
                    Assert.Equal(New Rectangle(0, 0, 32, 48), myTemplates.Single().Dimension)
+                   Assert.Equal("New mask", myMasksColors.Single().Name)
                    Assert.Empty(myColors)
                End Sub)
     End Sub
