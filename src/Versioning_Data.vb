@@ -6,7 +6,8 @@ Module Versioning_Data
 
     ''' <summary>
     ''' Picks a loader from the generator mode and the data file's version. A missing file or
-    ''' unknown version leaves empty lists. Any mode other than Advanced or MV leaves the current
+    ''' unknown version leaves empty lists, but for the MV templates, categories, parts and mask
+    ''' colours of a missing data_mv.dat. Any mode other than Advanced or MV leaves the current
     ''' data unchanged.
     ''' </summary>
     Public Sub LoadGeneratorData()
@@ -33,7 +34,11 @@ Module Versioning_Data
                         Case Else : EmptyGeneratorData()
                     End Select
                 Else
+                    ' Before any import the MV templates, categories, parts and mask colours still
+                    ' come from InitializeMVTemplates, as LoadDataMV_0_08 takes them.
                     EmptyGeneratorData()
+                    InitializeMVTemplates()
+                    AssociateSubPart()
                 End If
         End Select
     End Sub

@@ -3,15 +3,6 @@ Imports RPG_Maker_MV_Extended_Generator
 
 Public Class CharacterTests
 
-    Private Shared Function Imported() As Form6
-        FreshFolder()
-        Dim w = MainWindow()
-        w.Show()
-        ImportThroughForm2(w, GeneratorFolder())
-        w.lstCategory.SelectedIndex = 0
-        Return w
-    End Function
-
     ''' <summary>Picks element n of part row p, and gradient g for its first colour.</summary>
     Private Shared Sub Pick(w As Form6, p As Integer, n As Integer, Optional g As Integer = 0)
         w.lstParts.SelectedIndex = p

@@ -7,67 +7,12 @@ Imports RPG_Maker_MV_Extended_Generator
 ''' </summary>
 Public Class MVDialogTests
 
-    Private Shared failure As Exception
     Private Shared ReadOnly Ink As Color = Color.FromArgb(10, 20, 30)
 
 #Region "Helpers"
 
-    ''' <summary>
-    ''' Opens dialog T from the menu item and runs body on it, then closes it if body left it open.
-    ''' The body is posted from the harness's answer, because Mono's timer does not tick again
-    ''' while its own tick runs: posted, the dialogs the body opens are answered too. A failure in
-    ''' the body is thrown here.
-    ''' </summary>
-    Private Shared Sub Open(Of T As Form)(item As ToolStripMenuItem, body As Action(Of T))
-        failure = Nothing
-        Ui.Answer(New Action(Of Form)(Sub(f) f.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    body(CType(f, T))
-                Catch ex As Exception
-                    failure = ex
-                End Try
-                If f.Visible Then f.Close()
-            End Sub))))
-        item.PerformClick()
-        If failure IsNot Nothing Then Throw New Exception("The dialog's body failed", failure)
-    End Sub
-
-    ''' <summary>An answer for a colour or folder dialog: picks as the user would, then OK.</summary>
-    Private Shared Function Picking(pick As Action(Of CommonDialog)) As Action(Of Form)
-        Return Sub(f)
-                   pick(CType(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), CommonDialog))
-                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-               End Sub
-    End Function
-
     Private Shared Function Browsing(p As String) As Action(Of Form)
-        Return Picking(Sub(d) CType(d, FolderBrowserDialog).SelectedPath = p)
-    End Function
-
-    ''' <summary>Clicks a picture box or label, which have no PerformClick.</summary>
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Starts on a fresh folder and imports the sample through Form2.</summary>
-    Private Shared Function Imported() As Form6
-        FreshFolder()
-        Dim w = MainWindow()
-        w.Show()
-        ImportThroughForm2(w, GeneratorFolder())
-        Return w
-    End Function
-
-    ''' <summary>Closes the main window and starts it again on what is on disk.</summary>
-    Private Shared Function Restarted(w As Form6) As Form6
-        w.Close()
-        EmptyGeneratorData()
-        isLoaded = False
-        chara_data = Nothing
-        w = MainWindow()
-        w.Show()
-        Return w
+        Return Choosing(Of FolderBrowserDialog)(Sub(d) d.SelectedPath = p)
     End Function
 
     ''' <summary>
@@ -142,7 +87,7 @@ Public Class MVDialogTests
                    Dim w = MainWindow()
                    w.Show()
                    Dim folder = GeneratorFolder()
-                   Open(Of Form2)(w.mnuImportMV, Sub(f)
+                   Ui.Dialog(Of Form2)(w.mnuImportMV, Sub(f)
                                                      f.txtPageDefaultMVPath.Text = folder
                                                      f.btnBeginImport.PerformClick()
                                                  End Sub)
@@ -170,7 +115,7 @@ Public Class MVDialogTests
                    Dim folder = GeneratorFolder()
                    File.Delete(Path.Combine(folder, "TV", "Male", "TV_Body_p02.png"))
                    For Each reply In {DialogResult.No, DialogResult.Yes}
-                       Open(Of Form2)(w.mnuImportMV, Sub(f)
+                       Ui.Dialog(Of Form2)(w.mnuImportMV, Sub(f)
                                                          f.txtPageDefaultMVPath.Text = folder
                                                          Ui.Answer(reply)
                                                          f.btnBeginImport.PerformClick()
@@ -189,10 +134,24 @@ Public Class MVDialogTests
 #Region "Form10: resources"
 
     <Fact>
+    Public Sub Form10OpensBeforeAnyImport()
+        Ui.Run(Sub()
+                   FreshFolder()
+                   Dim w = MainWindow()
+                   w.Show()
+                   Ui.Dialog(Of Form10)(w.mnuManageAssets, Sub(f)
+                                                              Assert.Equal({"Male", "Female", "Kid"}, f.cmbCategories.Items.Cast(Of String).ToArray())
+                                                              Assert.Equal(0, f.lsvResourceList.Items.Count)
+                                                          End Sub)
+                   Assert.False(w.grpGenerator.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Form10ListsResourcesByCategoryAndPart()
         Ui.Run(Sub()
                    Dim w = Imported()
-                   Open(Of Form10)(w.mnuManageAssets, Sub(f)
+                   Ui.Dialog(Of Form10)(w.mnuManageAssets, Sub(f)
                                                           Dim rows = Function() f.lsvResourceList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "/" & i.SubItems(1).Text).ToArray()
                                                           Assert.Equal({"Male", "Female", "Kid"}, f.cmbCategories.Items.Cast(Of String).ToArray())
                                                           Assert.Equal("Body", f.cmbParts.SelectedItem)
@@ -212,7 +171,7 @@ Public Class MVDialogTests
                    Dim w = Imported()
                    Dim good = Package()
                    Dim wrong = Package(tvHeight:=100)
-                   Open(Of Form10)(w.mnuImportResources, Sub(f)
+                   Ui.Dialog(Of Form10)(w.mnuImportResources, Sub(f)
                                                              f.btnImportResources.PerformClick()
                                                              Ui.Answer(wrong, DialogResult.OK)
                                                              f.btnImportRXGESelectFile.PerformClick()
@@ -248,7 +207,7 @@ Public Class MVDialogTests
         Ui.Run(Sub()
                    Dim w = Imported()
                    Dim folder = GeneratorFolder()
-                   Open(Of Form10)(w.mnuImportResources, Sub(f)
+                   Ui.Dialog(Of Form10)(w.mnuImportResources, Sub(f)
                                                              f.btnImportResources.PerformClick()
                                                              f.TabControl1.SelectedTab = f.TabPage2
                                                              Ui.Answer(Browsing(Scratch()), DialogResult.OK)
@@ -286,7 +245,7 @@ Public Class MVDialogTests
                                  Return Path.Combine(dir, name)
                              End Function
                    Dim g = Color.FromArgb(Grey, Grey, Grey)
-                   Open(Of Form10)(w.mnuManageAssets, Sub(f)
+                   Ui.Dialog(Of Form10)(w.mnuManageAssets, Sub(f)
                                                           Dim choose = Sub(file As String)
                                                                            Ui.Answer(file)
                                                                            Click(f.picManual)
@@ -342,7 +301,7 @@ Public Class MVDialogTests
     Public Sub Form10RemovesAResourceAndItsFiles()
         Ui.Run(Sub()
                    Dim w = Imported()
-                   Open(Of Form10)(w.mnuManageAssets, Sub(f)
+                   Ui.Dialog(Of Form10)(w.mnuManageAssets, Sub(f)
                                                           f.lsvResourceList.Items(0).Selected = True
                                                           Ui.Answer(DialogResult.Yes)
                                                           f.btnRemove.PerformClick()
@@ -373,8 +332,8 @@ Public Class MVDialogTests
                        gr.FillRectangle(Brushes.Yellow, 0, 4, 256, 4)
                        bmp.Save(fs, Imaging.ImageFormat.Png)
                    End Using
-                   Open(Of Form9)(w.mnuColors, Sub(f)
-                                                   Ui.Answer(Picking(Sub(d) CType(d, ColorDialog).Color = Color.FromArgb(200, 40, 40)))
+                   Ui.Dialog(Of Form9)(w.mnuColors, Sub(f)
+                                                   Ui.Answer(Choosing(Of ColorDialog)(Sub(d) d.Color = Color.FromArgb(200, 40, 40)))
                                                    f.btnColorChangeGradient.PerformClick()
                                                    f.btnColorAddGradient.PerformClick()
                                                    Dim strip = myColors(2)
@@ -408,7 +367,7 @@ Public Class MVDialogTests
         Ui.Run(Sub()
                    Dim w = Imported()
                    Dim blue = Color.FromArgb(0, 0, 255).ToArgb()
-                   Open(Of Form9)(w.mnuColors, Sub(f)
+                   Ui.Dialog(Of Form9)(w.mnuColors, Sub(f)
                                                    f.lstColorsGradients.SelectedItems.Clear()
                                                    f.lstColorsGradients.Items(1).Selected = True
                                                    f.btnColorGradientUp.PerformClick()
@@ -431,7 +390,7 @@ Public Class MVDialogTests
     Public Sub Form9DiscardsChanges()
         Ui.Run(Sub()
                    Dim w = Imported()
-                   Open(Of Form9)(w.mnuColors, Sub(f)
+                   Ui.Dialog(Of Form9)(w.mnuColors, Sub(f)
                                                    f.btnColorRemoveGradient.PerformClick()
                                                    Assert.Equal(1, myColors.Count)
                                                    f.btnDiscard.PerformClick()

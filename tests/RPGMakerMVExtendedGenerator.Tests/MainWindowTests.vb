@@ -2,15 +2,6 @@ Imports RPG_Maker_MV_Extended_Generator
 
 Public Class MainWindowTests
 
-    ''' <summary>Starts on a fresh folder and imports the sample in MV mode.</summary>
-    Private Shared Function Imported() As Form6
-        FreshFolder()
-        Dim w = MainWindow()
-        w.Show()
-        ImportThroughForm2(w, GeneratorFolder())
-        Return w
-    End Function
-
     Private Shared Sub PickBody(w As Form6)
         w.lstCategory.SelectedIndex = 0
         w.lstParts.SelectedIndex = 0

@@ -25,41 +25,17 @@ Public Class ManageAssetsTests
     ''' (so its message boxes and file dialogs get answered), then presses OK.
     ''' </summary>
     Private Shared Sub Manage(w As Form6, steps As Action(Of Form3))
-        Dim failure As Exception = Nothing
-        Ui.Answer(New Action(Of Form)(Sub(f) f.BeginInvoke(Sub()
-                                                                 Try
-                                                                     steps(CType(f, Form3))
-                                                                     CType(f, Form3).btnOK.PerformClick()
-                                                                 Catch ex As Exception
-                                                                     failure = ex
-                                                                     f.Close()
-                                                                 End Try
-                                                             End Sub)))
-        w.mnuManageAssets.PerformClick()
-        If failure IsNot Nothing Then Throw New Exception("Manage assets failed", failure)
+        Ui.Dialog(Of Form3)(w.mnuManageAssets, Sub(f)
+                                                   steps(f)
+                                                   f.btnOK.PerformClick()
+                                               End Sub)
     End Sub
 
     ''' <summary>Closes the main window and starts it again in Advanced mode, from data.dat.</summary>
     Private Shared Function Restart(w As Form6) As Form6
-        w.Dispose()
-        generatorMode = gen2Mode.MV
-        EmptyGeneratorData()
-        w = MainWindow()
-        w.Show()
+        w = Restarted(w)
         w.mnuModeAdvanced.PerformClick()
         Return w
-    End Function
-
-    ''' <summary>Answers a colour dialog: Mono's dialog form holds its ColorDialog as "owner".</summary>
-    Private Shared Function ChooseColour(c As Color) As Action(Of Form)
-        Return Sub(f)
-                   Dim t = f.GetType()
-                   Do While t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing
-                       t = t.BaseType
-                   Loop
-                   CType(t.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ColorDialog).Color = c
-                   f.DialogResult = DialogResult.OK
-               End Sub
     End Function
 
     Private Shared Function Res(name As String) As String
@@ -237,7 +213,7 @@ Public Class ManageAssetsTests
                                  Assert.Equal(26, m.lstMask.Items.Count)
                                  m.btnRemoveMask.PerformClick()
                                  m.lstMask.Items(24).Selected = True
-                                 Ui.Answer(ChooseColour(Color.FromArgb(10, 200, 30)))
+                                 Ui.Answer(Choosing(Of ColorDialog)(Sub(d) d.Color = Color.FromArgb(10, 200, 30)))
                                  m.btnEditMask.PerformClick()
                                  ' The face picture of the first male body takes the new colour.
                                  m.TabControl1.SelectedTab = m.TabPage4

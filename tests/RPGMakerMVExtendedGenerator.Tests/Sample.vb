@@ -60,6 +60,15 @@ Friend Module Sample
         Return root
     End Function
 
+    ''' <summary>Starts on a fresh folder and imports the sample in MV mode.</summary>
+    Friend Function Imported() As Form6
+        FreshFolder()
+        Dim w = MainWindow()
+        w.Show()
+        ImportThroughForm2(w, GeneratorFolder())
+        Return w
+    End Function
+
     ''' <summary>
     ''' Imports the sample folder through the main window's "Import default MV assets..." (Form2).
     ''' </summary>

@@ -12,6 +12,7 @@ Friend Module Ui
     Private answers As New Queue(Of Object)
     Private answered As New HashSet(Of Form)
     Private unexpected As New List(Of String)
+    Private answerFailure As Exception
     ''' <summary>Title and text of each message box shown, in order.</summary>
     Friend Messages As New List(Of String)
 
@@ -48,9 +49,11 @@ Friend Module Ui
         Assert.True(t.Join(TimeSpan.FromMinutes(2)), "The test's window did not answer within two minutes")
         Dim left = answers.Count
         Dim surprises = String.Join("; ", unexpected)
+        If answerFailure IsNot Nothing Then failure = answerFailure
         answers.Clear()
         answered.Clear()
         unexpected.Clear()
+        answerFailure = Nothing
         If failure IsNot Nothing Then Throw New Exception("Test body failed", failure)
         Assert.True(left = 0, left & " queued dialog answers were not used")
         Assert.True(surprises = "", "Dialogs nobody expected: " & surprises)
@@ -89,10 +92,58 @@ Friend Module Ui
                 CType(a, Action(Of Form))(f)
             End If
         Catch ex As Exception
-            unexpected.Add(f.Text & " failed: " & ex.ToString())
+            If answerFailure Is Nothing Then answerFailure = ex
             f.DialogResult = DialogResult.Cancel
+            f.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Opens the dialog that the menu item shows, runs body on it (from the dialog's own message
+    ''' loop, so the dialogs that body opens are answered too: more answers them, in order), then
+    ''' closes it if body left it open. A failure in body fails the test here.
+    ''' </summary>
+    Friend Sub Dialog(Of T As Form)(item As ToolStripMenuItem, body As Action(Of T), ParamArray more() As Object)
+        Answer(New Action(Of Form)(Sub(f)
+                                       body(CType(f, T))
+                                       If f.Visible Then f.Close()
+                                   End Sub))
+        Answer(more)
+        item.PerformClick()
+        If answerFailure IsNot Nothing Then Throw New Exception(item.Text & " failed", answerFailure)
+    End Sub
+
+    ''' <summary>
+    ''' An answer for a colour or folder dialog: sets it as the user would (Mono's dialog form holds
+    ''' its dialog as "owner"), then OK.
+    ''' </summary>
+    Friend Function Choosing(Of T As CommonDialog)(pick As Action(Of T)) As Action(Of Form)
+        Return Sub(f)
+                   Dim type = f.GetType()
+                   Do While type.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing
+                       type = type.BaseType
+                   Loop
+                   pick(CType(type.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), T))
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    ''' <summary>Clicks a control that has no PerformClick: a picture box, a label.</summary>
+    Friend Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Closes the main window and starts the program again on what is on disk (MV mode).</summary>
+    Friend Function Restarted(w As Form6) As Form6
+        w.Dispose()
+        generatorMode = gen2Mode.MV
+        EmptyGeneratorData()
+        isLoaded = False
+        chara_data = Nothing
+        w = MainWindow()
+        w.Show()
+        Return w
+    End Function
 
     ''' <summary>
     ''' Empties the program's folders and data, as on a first start, in MV mode.

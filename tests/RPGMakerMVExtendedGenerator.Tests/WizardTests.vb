@@ -12,20 +12,7 @@ Public Class WizardTests
     ''' body opens, in order. A failure inside the wizard is thrown here.
     ''' </summary>
     Private Shared Sub Wizard(w As Form6, body As Action(Of Form7), ParamArray more() As Object)
-        Dim failure As Exception = Nothing
-        ' The body runs from the wizard's own message loop, not from the answering timer, so the
-        ' timer answers the dialogs the body opens.
-        Ui.Answer(New Action(Of Form)(Sub(f) f.BeginInvoke(New Action(Sub()
-                                                                             Try
-                                                                                 body(CType(f, Form7))
-                                                                             Catch ex As Exception
-                                                                                 failure = ex
-                                                                                 f.Dispose()
-                                                                             End Try
-                                                                         End Sub))))
-        Ui.Answer(more)
-        w.mnuImportResources.PerformClick()
-        If failure IsNot Nothing Then Throw New Exception("The wizard failed", failure)
+        Ui.Dialog(w.mnuImportResources, body, more)
     End Sub
 
     ''' <summary>A fresh folder in Advanced mode, with the sample imported through the wizard.</summary>
@@ -55,6 +42,10 @@ Public Class WizardTests
         w.mnuModeAdvanced.PerformClick()
     End Sub
 
+    Private Shared Function Colour(c As Color) As Action(Of Form)
+        Return Choosing(Of ColorDialog)(Sub(d) d.Color = c)
+    End Function
+
     Private Shared Function Resource(category As String, name As String) As gen2Resource
         Return myResources.First(Function(r) r.Category = category And r.Name = name)
     End Function
@@ -72,11 +63,6 @@ Public Class WizardTests
                    Assert.Equal(5, myResources.Count)
                    Assert.Equal(3, w.lstElements.Items.Count)
                End Sub)
-    End Sub
-
-    ''' <summary>Clicks a label, as the user does on the template panels.</summary>
-    Private Shared Sub ClickLabel(l As Label)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l, {EventArgs.Empty})
     End Sub
 
     <Fact>
@@ -100,7 +86,7 @@ Public Class WizardTests
                                  ' The four templates and the numbered places beside them.
                                  Dim labels = f.pnlTemplates.Controls.OfType(Of Label)().ToList()
                                  Assert.True(labels.Count > 5)
-                                 ClickLabel(labels.First(Function(l) Val(l.Tag) = 2))
+                                 Click(labels.First(Function(l) Val(l.Tag) = 2))
                                  place = New Point(CInt(f.txtTemplateX.Text), CInt(f.txtTemplateY.Text))
                                  f.btnNext.PerformClick()
                                  f.btnBack.PerformClick()
@@ -218,15 +204,6 @@ Public Class WizardTests
                End Sub)
     End Sub
 
-    ''' <summary>Answers a colour dialog with this colour.</summary>
-    Private Shared Function PickColour(c As Color) As Action(Of Form)
-        Return Sub(d)
-                   Dim owner = d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
-                   CType(owner.GetValue(d), ColorDialog).Color = c
-                   d.DialogResult = DialogResult.OK
-               End Sub
-    End Function
-
     <Fact>
     Public Sub EditsMaskColoursAndGradients()
         Ui.Run(Sub()
@@ -254,7 +231,7 @@ Public Class WizardTests
                                  f.lstColorsGradients.Items(3).Selected = True
                                  f.btnColorRemoveGradient.PerformClick()
                                  f.btnNext.PerformClick()
-                             End Sub, PickColour(Color.FromArgb(10, 20, 30)), PickColour(Color.Green), yellow)
+                             End Sub, Colour(Color.FromArgb(10, 20, 30)), Colour(Color.Green), yellow)
                    For Each again In {False, True}
                        If again Then Restart(w)
                        Dim cape = myMasksColors.Last()
@@ -328,7 +305,7 @@ Public Class WizardTests
                                  f.btnNext.PerformClick()
                                  f.btnColorChangeMask.PerformClick()
                                  f.btnNext.PerformClick()
-                             End Sub, PickColour(Color.FromArgb(1, 2, 3)))
+                             End Sub, Colour(Color.FromArgb(1, 2, 3)))
                    Wizard(w, Sub(f)
                                  f.btnNext.PerformClick()
                                  f.optImportRXGE.Checked = True
