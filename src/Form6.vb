@@ -227,7 +227,7 @@ Public Class Form6
                 pieceCount = pieceCount + 1
 
                 If currFile.hasIcon Then
-                    ' Icons are named "<Category>_<Name>_icon.png" in the Resources folder, for
+                    ' Icons are named "<Category>_<Name>_icon.png" in the mode's folder, for
                     ' example "Face_F01_icon.png".
                     Dim localImagePath = currFile.Category & "_" & currFile.Name & "_icon.png"
                     locResources.Add(currFile)
