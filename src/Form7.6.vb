@@ -858,8 +858,7 @@ Partial Public Class Form7
             If hsl_color.Lightness > 1 Then hsl_color.Lightness = 1
 
             rgb_color = HSL_To_RGB(hsl_color)
-            ' Step i fills the picture's column i - 1, so columns 0 to 255 are all drawn.
-            g.FillRectangle(New SolidBrush(rgb_color), New Rectangle(i - 1, 0, 1, 4))
+            g.FillRectangle(New SolidBrush(rgb_color), New Rectangle(i, 0, 1, 4))
 
         Next
 

@@ -240,10 +240,12 @@ Public Class WizardTests
                        Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), cape.RGB.ToArgb())
                        Assert.True(cape.AffectAll)
                        Assert.Equal(4, w.lstGradients.Items.Count)
-                       ' Blue, red, then the green one made here, drawn from its first column.
+                       ' Blue, red, then the green one made here, drawn from its first column (white)
+                       ' to its last (black).
                        Assert.Equal(Color.Blue.ToArgb(), myColors(0).GetPixel(255, 0).ToArgb())
                        Assert.Equal(Color.Red.ToArgb(), myColors(1).GetPixel(255, 0).ToArgb())
-                       Assert.Equal(255, myColors(2).GetPixel(0, 0).A)
+                       Assert.Equal(Color.White.ToArgb(), myColors(2).GetPixel(0, 0).ToArgb())
+                       Assert.Equal(Color.Black.ToArgb(), myColors(2).GetPixel(255, 0).ToArgb())
                    Next
                End Sub)
     End Sub
