@@ -20,7 +20,14 @@ Public Class Form2
     End Sub
 
     Private Sub CheckPathValidity()
-        Dim templateFolderPath As String = txtPageDefaultMVPath.Text
+        CheckPathValidity(txtPageDefaultMVPath.Text, btnBeginImport, lblPageDefaultMVImportStatus, pBarPageDefaultMV)
+    End Sub
+
+    ''' <summary>
+    ''' Enables the Begin import button when templateFolderPath is an MV Generator folder and sets
+    ''' the status label. Form2 checks its own page, the wizard (Form7) its default-MV page.
+    ''' </summary>
+    Friend Shared Sub CheckPathValidity(templateFolderPath As String, btnBeginImport As Button, lblPageDefaultMVImportStatus As Label, pBarPageDefaultMV As ProgressBar)
         Dim validity As Boolean = False
 
         If Directory.Exists(templateFolderPath) Then

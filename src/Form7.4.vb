@@ -548,29 +548,11 @@ Partial Public Class Form7
     End Sub
 
     ''' <summary>
-    ''' The default-MV page's path check, as Form2's CheckPathValidity: the folder holding
+    ''' The default-MV page's path check, through Form2's CheckPathValidity: the folder holding
     ''' gradients.png is taken for the MV Generator folder, and Begin Importation is enabled.
     ''' </summary>
     Private Sub CheckGeneratorPathValidity()
-        Dim templateFolderPath As String = txtPageDefaultMVPath.Text
-        Dim validity As Boolean = False
-
-        If IO.Directory.Exists(templateFolderPath) Then
-            If Microsoft.VisualBasic.Right(templateFolderPath, 1) <> "\" Then
-                templateFolderPath += "\"
-            End If
-            If IO.File.Exists(templateFolderPath + "gradients.png") Then
-                validity = True
-            End If
-        End If
-
-        btnPageDefaultMVBeginImport.Enabled = validity
-        If validity Then
-            lblPageDefaultMVImportStatus.Text = ""
-        Else
-            lblPageDefaultMVImportStatus.Text = "Please select the MV Generator folder to import the resources."
-        End If
-        pBarPageDefaultMV.Visible = False
+        Form2.CheckPathValidity(txtPageDefaultMVPath.Text, btnPageDefaultMVBeginImport, lblPageDefaultMVImportStatus, pBarPageDefaultMV)
     End Sub
 
     Private Sub btnPageDefaultMVBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPageDefaultMVBrowse.Click
