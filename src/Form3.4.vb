@@ -403,6 +403,7 @@ Partial Public Class Form3
         tpl.Name = "New template"
         tpl.Key = ckey
         tpl.Dimension = New Rectangle(0, 0, 100, 100)
+        tpl.ElementsPerSheet = New Point(1, 1)
         tpl.Priorities = New List(Of String)
         myTemplates.Add(tpl)
 

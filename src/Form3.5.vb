@@ -442,6 +442,7 @@ Partial Public Class Form3
         newPart.Subparts = New List(Of String)
         myParts.Add(newPart)
         UpdatePartList()
+        UpdateCategoryData()
         lstParts.SelectedIndex = lstParts.Items.Count - 1
     End Sub
     Private Sub btnSubPartAdd_Click(sender As Object, e As EventArgs) Handles btnSubPartAdd.Click

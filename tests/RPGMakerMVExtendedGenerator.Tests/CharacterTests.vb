@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports RPG_Maker_MV_Extended_Generator
 
 Public Class CharacterTests
@@ -8,10 +7,6 @@ Public Class CharacterTests
         w.lstParts.SelectedIndex = p
         w.lstElements.Items(n).Selected = True
         If g > 0 Then w.lstGradients.Items(g).Selected = True
-    End Sub
-
-    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
-        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, {target, e}.Skip(If(name.StartsWith("On"), 1, 0)).ToArray())
     End Sub
 
     <Fact>

@@ -81,6 +81,44 @@ Public Class ManageAssetsTests
     End Sub
 
     <Fact>
+    Public Sub ANewTemplateIsExportedAsASheetOfOneCell()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.btnAddTemplate.PerformClick()
+                                 m.txtTemplateX.Text = "720"
+                                 m.btnUpdateTemplate.PerformClick()
+                             End Sub)
+                   Pick(w, "Male", "Body")
+                   Dim sheet = Path.Combine(Scratch(), "sheet.png")
+                   Ui.Answer(New Action(Of Form)(Sub(f)
+                                                     Ui.Answer(sheet)
+                                                     CType(f, Form8).btnExportPicture.PerformClick()
+                                                 End Sub))
+                   Raise(w, "picPreview_MouseDown", New MouseEventArgs(MouseButtons.Right, 1, 770, 50, 0))
+                   Assert.Equal("Export New template (Key1)...", w.mnuContextExport.Text)
+                   w.cMenu.Close()
+                   w.mnuContextExport.PerformClick()
+                   Assert.Equal(New Size(100, 100), GetImageFromStream(sheet).Size)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddingAPartKeepsTheSelectedCategorysTicks()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage2
+                                 m.lstCategories.SelectedIndex = 0
+                                 m.btnAddNewPart.PerformClick()
+                                 m.lstParts.SetItemChecked(19, True)
+                                 m.btnUpdateCategoryName.PerformClick()
+                             End Sub)
+                   Assert.Equal(Enumerable.Range(0, 20), myCategories(0).Parts.OrderBy(Function(p) p))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CategoriesAreAddedRenamedDuplicatedAndRemoved()
         Ui.Run(Sub()
                    Dim w = Advanced()

@@ -133,6 +133,11 @@ Friend Module Ui
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Calls a form's event handler, or a control's On... method, with the given event.</summary>
+    Friend Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, {target, e}.Skip(If(name.StartsWith("On"), 1, 0)).ToArray())
+    End Sub
+
     ''' <summary>Closes the main window and starts the program again on what is on disk (MV mode).</summary>
     Friend Function Restarted(w As Form6) As Form6
         w.Dispose()
