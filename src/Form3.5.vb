@@ -473,6 +473,7 @@ Partial Public Class Form3
         Dim partCount As Integer
         If lstCategories.SelectedIndex > -1 Then
             tmp = myCategories(lstCategories.SelectedIndex)
+            If tmp.Name <> txtCategoryName.Text Then RenameCategoryResources(tmp.Name, txtCategoryName.Text)
             tmp.Name = txtCategoryName.Text
             tmp.Parts = New List(Of Integer)
             ' Parts is rebuilt from the checked boxes, whose positions are myParts indices.

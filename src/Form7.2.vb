@@ -16,6 +16,9 @@ Partial Public Class Form7
     Dim added_files As New List(Of Integer)
     Dim resource_list_id As New List(Of Integer)
     Dim resource_files_to_delete As New List(Of String)
+    ' Each category's name when the categories page opened, in myCategories order; Nothing for
+    ' one added or duplicated on the page.
+    Dim category_old_names As New List(Of String)
 
     Public Sub New()
         InitializeComponent()

@@ -190,6 +190,12 @@ Partial Public Class Form7
                 SaveAllChanges()
 
             Case 300 'Edit Categories
+                ' Resources name their category, so a renamed category takes its resources along.
+                For i As Integer = 1 To myCategories.Count
+                    If category_old_names(i - 1) IsNot Nothing And category_old_names(i - 1) <> myCategories(i - 1).Name Then
+                        RenameCategoryResources(category_old_names(i - 1), myCategories(i - 1).Name)
+                    End If
+                Next
                 SaveAllChanges()
 
             Case 400 'Export resources and templates

@@ -877,6 +877,7 @@ Partial Public Class Form7
         ' check marks for as many rows as lstManageParts holds.
         UpdateCategoryList()
         UpdatePartList()
+        category_old_names = myCategories.Select(Function(c) c.Name).ToList()
         If myCategories.Count > 0 Then
             lstManageCategories.SelectedIndex = 0
         Else

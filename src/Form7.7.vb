@@ -29,6 +29,7 @@ Partial Public Class Form7
         buffercat.Name = GetNewCategoryName()
         buffercat.Parts = New List(Of Integer)
         myCategories.Add(buffercat)
+        category_old_names.Add(Nothing)
         UpdateCategoryList()
         lstManageCategories.SelectedIndex = (lstManageCategories.Items.Count - 1)
     End Sub
@@ -45,6 +46,7 @@ Partial Public Class Form7
                 buffercat.Parts.Add(i)
             Next
             myCategories.Add(buffercat)
+            category_old_names.Add(Nothing)
             UpdateCategoryList()
             lstManageCategories.SelectedIndex = (lstManageCategories.Items.Count - 1)
         End If
@@ -72,6 +74,7 @@ Partial Public Class Form7
         If lstManageCategories.SelectedIndex > -1 Then
             Dim selindex As Integer = lstManageCategories.SelectedIndex
             myCategories.RemoveAt(lstManageCategories.SelectedIndex)
+            category_old_names.RemoveAt(selindex)
             UpdateCategoryList()
             ' The selection stays at the same position, moves to the new last item if the last one
             ' was removed, and editing is disabled when no category is left.

@@ -864,6 +864,32 @@ Module Module1
     End Function
 
     ''' <summary>
+    ''' Moves every resource of the category oldName to newName: its Category, and its icon and
+    ''' pictures in the mode's folder, which are named Category_Name_..., so Kid_Bob_icon.png
+    ''' becomes Child_Bob_icon.png. A picture the resource lists but the folder lacks is skipped.
+    ''' </summary>
+    Public Sub RenameCategoryResources(oldName As String, newName As String)
+        For i As Integer = 1 To myResources.Count
+            Dim r As gen2Resource = myResources(i - 1)
+            If r.Category = oldName Then
+                Dim names As New List(Of String) From {"icon.png"}
+                For Each fileList In r.Files
+                    For Each fi In fileList
+                        names.Add(fi.Name & ".png")
+                        If fi.hasMaskFile Then names.Add(fi.Name & "_c.png")
+                    Next
+                Next
+                For Each n In names
+                    Dim oldFile As String = ResourcesPath() & oldName & "_" & r.Name & "_" & n
+                    If File.Exists(oldFile) Then My.Computer.FileSystem.RenameFile(oldFile, newName & "_" & r.Name & "_" & n)
+                Next
+                r.Category = newName
+                myResources(i - 1) = r
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' True only when the folder exists and has at least one immediate subfolder named Face, SV,
     ''' TV, TVD or Variation. Files and deeper folders are not examined.
     ''' </summary>

@@ -133,10 +133,19 @@ Public Class ManageAssetsTests
                                  m.lstCategories.SelectedIndex = 1
                                  Ui.Answer(DialogResult.Yes)
                                  m.btnRemoveCategory.PerformClick()
+                                 m.lstCategories.SelectedIndex = 0
+                                 m.txtCategoryName.Text = "Man"
+                                 m.btnUpdateCategoryName.PerformClick()
+                                 m.TabControl1.SelectedTab = m.TabPage4
+                                 m.dataResources.Rows(0).Selected = True
                              End Sub)
                    Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_TV_Body.png")))
+                   Assert.True(File.Exists(Res("Man_Kadokawa_Body_p01_TV_Body_c.png")))
+                   Assert.True(File.Exists(Res("Man_Kadokawa_Body_p01_icon.png")))
                    For i = 1 To 2
-                       Assert.Equal({"Male", "Kid", "Elf", "Male_Copy"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                       Assert.Equal({"Man", "Kid", "Elf", "Male_Copy"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                       Pick(w, "Man", "Body")
+                       Assert.Equal(Grey, PreviewPixel(w, "TV", 30, 30).R)
                        Assert.Equal(2, myResources.Count)
                        w.lstCategory.SelectedIndex = 2
                        Assert.Equal({"Front Hair"}, w.lstParts.Items.Cast(Of String).ToArray())

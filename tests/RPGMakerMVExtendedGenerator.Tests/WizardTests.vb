@@ -276,11 +276,17 @@ Public Class WizardTests
                                  f.btnManageDuplicateCategory.PerformClick()
                                  f.lstManageCategories.SelectedIndex = 1
                                  f.btnManageRemoveCategory.PerformClick()
+                                 f.lstManageCategories.SelectedIndex = 0
+                                 f.txtManageCategoryName.Text = "Man"
                                  f.btnNext.PerformClick()
                              End Sub)
+                   Assert.True(File.Exists(Path.Combine(MyPath, "Resources", "Man_Kadokawa_Body_p02_TV_Body.png")))
                    For Each again In {False, True}
                        If again Then Restart(w)
-                       Assert.Equal({"Male", "Kid", "Elf", "Category1"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                       Assert.Equal({"Man", "Kid", "Elf", "Category1"}, w.lstCategory.Items.Cast(Of String).ToArray())
+                       w.lstCategory.SelectedIndex = 0
+                       w.lstParts.SelectedItem = "Body"
+                       Assert.Equal(3, w.lstElements.Items.Count)
                        w.lstCategory.SelectedIndex = 3
                        Assert.Equal({"Face"}, w.lstParts.Items.Cast(Of String).ToArray())
                    Next
