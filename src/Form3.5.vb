@@ -473,7 +473,7 @@ Partial Public Class Form3
         Dim partCount As Integer
         If lstCategories.SelectedIndex > -1 Then
             tmp = myCategories(lstCategories.SelectedIndex)
-            If tmp.Name <> txtCategoryName.Text Then RenameCategoryResources(tmp.Name, txtCategoryName.Text)
+            Dim oldName As String = tmp.Name
             tmp.Name = txtCategoryName.Text
             tmp.Parts = New List(Of Integer)
             ' Parts is rebuilt from the checked boxes, whose positions are myParts indices.
@@ -484,6 +484,11 @@ Partial Public Class Form3
             ' at the same index and removing the old entry, which the insert pushed to index + 1.
             myCategories.Insert(lstCategories.SelectedIndex, tmp)
             myCategories.RemoveAt(lstCategories.SelectedIndex + 1)
+            ' Resources name their category, so a renamed category takes its resources along.
+            If oldName <> tmp.Name Then
+                RenameCategoryResources(oldName, tmp.Name)
+                UpdateResourceList()
+            End If
             partCount = tmp.Parts.Count
             ' For example, "Hair" with three checked parts is shown as "Hair (3 parts)".
             If partCount = 1 Then
