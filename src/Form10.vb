@@ -325,22 +325,14 @@ Public Class Form10
                     Dim i As Integer = 0
                     For Each mask_color In the_ress.MaskColors
 
-                        Dim already_exists As Boolean = False
                         For a = 1 To myMasksColors.Count
                             ' Masks are matched by RGB only; the package's mask name plays no
-                            ' part.
+                            ' part. A colour not in MV's fixed list is not added; its files fall back to -1 below.
                             If myMasksColors.Item(a - 1).RGB = mask_color.RGB Then
-                                already_exists = True
                                 new_ress.MaskColors.Add(a - 1)
                                 mask_list.Add(a - 1, the_ress.MaskColorsID(i).ToString)
                             End If
                         Next
-
-                        If Not already_exists Then
-                            myMasksColors.Add(mask_color)
-                            new_ress.MaskColors.Add(myMasksColors.Count - 1)
-                            mask_list.Add(myMasksColors.Count - 1, the_ress.MaskColorsID(i).ToString)
-                        End If
 
                         i += 1
 
@@ -437,8 +429,6 @@ Public Class Form10
 
             'Finish import
             SaveGeneratorMVData()
-            ' LoadUI rebuilds the mask swatches, so mask colours added by the import appear in the
-            ' manual-addition list.
             LoadUI()
             Form6.ReloadUI()
             MessageBox.Show("Importation complete.", "Importation complete", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -615,12 +605,12 @@ Public Class Form10
                         ' The second path segment is the category, e.g. "SV\Kid\" gives "Kid".
                         Dim cur_cat As String = Split(proc, "\")(1)
                         ' cur_part(0) becomes the resource's Part, and cur_part(1) goes into its
-                        ' name and key. A result with fewer than two entries means the file is
+                        ' name and key. An unknown subpart gives no part name, and the file is
                         ' skipped.
                         Dim cur_part() As String = GetPartName(item_info(1))
 
                         'Check if the subpart is usable by the generator
-                        If Not cur_part.Count < 2 Then
+                        If cur_part(0) IsNot Nothing Then
                             Dim ress_key As String = ""
                             If txtImportDirName.Text = "Generator" Then
                                 ress_key = cur_cat & "_Kadokawa_" & cur_part(1) & "_" & item_info(2)
@@ -695,7 +685,7 @@ Public Class Form10
                                     info.Name = info.Template & "_" & info.SubPart
 
                                     System.IO.File.Copy(f, myExecFolder & f_name & ".png", True)
-                                    cur_ress.Files(template_id).Add(info)
+                                    If Not cur_ress.Files(template_id).Contains(info) Then cur_ress.Files(template_id).Add(info)
 
                                 Else
 
@@ -722,7 +712,7 @@ Public Class Form10
                                         If Not cur_ress.MaskColors.Contains(maskcolor_id) Then cur_ress.MaskColors.Add(maskcolor_id)
                                         System.IO.File.Copy(f, myExecFolder & f_name & ".png", True)
                                         info.Name = info.Template & "_" & info.SubPart & "_" & Microsoft.VisualBasic.Right(item_info(3), 1)
-                                        cur_ress.Files(template_id).Add(info)
+                                        If Not cur_ress.Files(template_id).Contains(info) Then cur_ress.Files(template_id).Add(info)
 
                                     Else
 
@@ -731,7 +721,7 @@ Public Class Form10
                                         f_name = cur_ress.Category & "_" & cur_ress.Name & "_" & info.Template & "_" & info.SubPart & "_" & Microsoft.VisualBasic.Right(item_info(3), 1)
                                         System.IO.File.Copy(f, myExecFolder & f_name & ".png", True)
                                         info.Name = info.Template & "_" & info.SubPart & "_" & Microsoft.VisualBasic.Right(item_info(3), 1)
-                                        cur_ress.Files(template_id).Add(info)
+                                        If Not cur_ress.Files(template_id).Contains(info) Then cur_ress.Files(template_id).Add(info)
 
                                     End If
 

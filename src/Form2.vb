@@ -158,7 +158,7 @@ Public Class Form2
                         Dim test2 As String() = Split(Path.GetFileNameWithoutExtension(f), "_")
                         If test2.Count >= 3 Then
                             Dim partName As String() = GetPartName(test2(1))
-                            If partName.Count >= 2 Then
+                            If partName(0) IsNot Nothing Then
                                 'We have the important information to continue
                                 Dim key As String = categoryName + "_Kadokawa_" + partName(1) + "_" + test2(2)
                                 Dim mynewResources As gen2Resource

@@ -76,6 +76,25 @@ Public Class MVDialogTests
         Return file
     End Function
 
+    ''' <summary>The sample folder with a Male TV picture of the subpart Hat, which no part lists.</summary>
+    Private Shared Function FolderWithAHat() As String
+        Dim folder = GeneratorFolder()
+        Picture(Path.Combine(folder, "TV", "Male", "TV_Hat_p01.png"), 144, 192, Ink)
+        Return folder
+    End Function
+
+    ''' <summary>Imports this folder through Form10's folder tab as "Pack", credited to "Me".</summary>
+    Private Shared Sub ImportingFolder(f As Form10, folder As String)
+        f.btnImportResources.PerformClick()
+        f.TabControl1.SelectedTab = f.TabPage2
+        Ui.Answer(Browsing(folder))
+        f.btnImportDirBrowse.PerformClick()
+        f.txtImportDirCredits.Text = "Me"
+        f.txtImportDirName.Text = "Pack"
+        Ui.Answer(DialogResult.OK)
+        f.btnImportDirStart.PerformClick()
+    End Sub
+
 #End Region
 
 #Region "Form2: import default MV assets"
@@ -126,6 +145,16 @@ Public Class MVDialogTests
                    Next
                    Assert.False(myResources.Any(Function(r) r.Name = "Kadokawa_Body_p02"))
                    Assert.Equal(2, w.lstElements.Items.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Form2SkipsPicturesOfAnUnknownSubpart()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   ImportThroughForm2(w, FolderWithAHat(), DialogResult.Yes)
+                   Assert.Equal(5, myResources.Count)
+                   Assert.Empty(ResourceFiles("Male_Kadokawa__"))
                End Sub)
     End Sub
 
@@ -183,21 +212,20 @@ Public Class MVDialogTests
                                                              Assert.Equal({"Male - Pkg"}, f.chkImportRXGEResources.Items.Cast(Of String).ToArray())
                                                              Ui.Answer(DialogResult.OK)
                                                              f.btnImportRXGEStart.PerformClick()
-                                                             ' Ink is new: it is added as mask colour 24 and shows in the wizard's mask list.
-                                                             Assert.Equal(Ink, myMasksColors(24).RGB)
-                                                             Assert.Equal(26, f.lsvMask.Items.Count)
+                                                             ' Ink is not among MV's fixed mask colours: it is not added.
+                                                             Assert.Equal(24, myMasksColors.Count)
                                                          End Sub)
                    Dim pkg = Resource("Pkg")
                    Assert.Equal("Someone", pkg.Credits)
-                   Assert.Equal({0, 24}, pkg.MaskColors.ToArray())
-                   Assert.Equal(24, pkg.Files(0).Single().MaskID)
+                   Assert.Equal({0}, pkg.MaskColors.ToArray())
+                   Assert.Equal(-1, pkg.Files(0).Single().MaskID)
                    Assert.Equal(0, pkg.Files(1).Single().MaskID)
                    Assert.Equal({"Male_Pkg_FG_Body_1.png", "Male_Pkg_TV_Body_1.png"}, ResourceFiles("Male_Pkg_"))
                    For Each pass In {1, 2}
                        If pass = 2 Then w = Restarted(w)
-                       PickBody(w, "Pkg", 1, 2)
+                       PickBody(w, "Pkg", 1)
                        Assert.Equal(Color.FromArgb(255, 200, 200).ToArgb(), PreviewPixel(w, "TV", 30, 30).ToArgb())
-                       Assert.Equal(Color.FromArgb(200, 200, 255).ToArgb(), PreviewPixel(w, "FG", 30, 30).ToArgb())
+                       Assert.Equal(Color.FromArgb(Grey, Grey, Grey).ToArgb(), PreviewPixel(w, "FG", 30, 30).ToArgb())
                    Next
                End Sub)
     End Sub
@@ -232,6 +260,29 @@ Public Class MVDialogTests
                    w = Restarted(w)
                    PickBody(w, "Pack_Body_p01", 2)
                    Assert.Equal(Color.FromArgb(200, 200, 255).ToArgb(), PreviewPixel(w, "SV", 30, 30).ToArgb())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Form10ImportsAFolderTwiceWithoutDoublingItsFiles()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim folder = GeneratorFolder()
+                   For Each pass In {1, 2}
+                       Ui.Dialog(Of Form10)(w.mnuImportResources, Sub(f) ImportingFolder(f, folder))
+                   Next
+                   Assert.Equal({1, 1, 1, 1}, Resource("Pack_Body_p01").Files.Take(4).Select(Function(l) l.Count).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Form10SkipsPicturesOfAnUnknownSubpart()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim folder = FolderWithAHat()
+                   Ui.Dialog(Of Form10)(w.mnuImportResources, Sub(f) ImportingFolder(f, folder))
+                   Assert.Equal(10, myResources.Count)
+                   Assert.Empty(ResourceFiles("Male_Pack__"))
                End Sub)
     End Sub
 
