@@ -327,7 +327,8 @@ Public Class Form10
 
                         For a = 1 To myMasksColors.Count
                             ' Masks are matched by RGB only; the package's mask name plays no
-                            ' part. A colour not in MV's fixed list is not added; its files fall back to -1 below.
+                            ' part. A colour not in MV's fixed list is not added; its files fall
+                            ' back to -1 below.
                             If myMasksColors.Item(a - 1).RGB = mask_color.RGB Then
                                 new_ress.MaskColors.Add(a - 1)
                                 mask_list.Add(a - 1, the_ress.MaskColorsID(i).ToString)
