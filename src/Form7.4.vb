@@ -407,11 +407,19 @@ Partial Public Class Form7
 
                 For n As Integer = 0 To myTemplates.Count - 1
                     If myTemplates(n).Coloring = gen2TemplateColoring.Mask Then
-                        ' Every pending _c.png image is scanned, whichever template it belongs to.
-                        ' Contains keeps each colour once.
-                        For p As Integer = 0 To manual_dst_paths.Count - 1
-                            If InStr(manual_dst_paths(p), "_c.png") > 0 Then
-                                Dim colorlist As List(Of Integer) = GetMaskColorList(manual_src_pics(p))
+                        ' Each file's mask is scanned: the one queued in this edit, else its file in
+                        ' Resources unless queued for deletion. Contains keeps each colour once.
+                        For Each n2 As gen2FileInfo In new_manual_ressource.Files(n)
+                            Dim mask_name As String = new_manual_ressource.Category & "_" & new_manual_ressource.Name & "_" & n2.Name & "_c.png"
+                            Dim p As Integer = manual_dst_paths.IndexOf(mask_name)
+                            Dim mask_pic As Image = Nothing
+                            If p > -1 Then
+                                mask_pic = manual_src_pics(p)
+                            ElseIf Not resource_files_to_delete.Contains(My.Application.Info.DirectoryPath & "\Resources\" & mask_name) Then
+                                mask_pic = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & mask_name)
+                            End If
+                            If n2.hasMaskFile And Not mask_pic Is Nothing Then
+                                Dim colorlist As List(Of Integer) = GetMaskColorList(mask_pic)
                                 For Each q As Integer In colorlist
                                     If Not new_manual_ressource.MaskColors.Contains(q) Then new_manual_ressource.MaskColors.Add(q)
                                 Next

@@ -493,4 +493,32 @@ Public Class WizardTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub EditingAResourceKeepsTheMaskColoursOfItsUnchangedMasks()
+        Ui.Run(Sub()
+                   Dim w = Imported()
+                   Dim dir = Scratch()
+                   Picture(Path.Combine(dir, "tvd.png"), 144, 48, Color.Gray)
+                   Picture(Path.Combine(dir, "tvd_c.png"), 144, 48, Sample.Skin)
+                   Dim row = myResources.FindIndex(Function(r) r.Category = "Male" And r.Name = "Kadokawa_FrontHair_p01")
+                   Wizard(w, Sub(f)
+                                 f.optManageResources.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.lsvResourceList.SelectedIndices.Clear()
+                                 f.lsvResourceList.Items(row).Selected = True
+                                 f.btnManageResourcesEdit.PerformClick()
+                                 f.lstEditResourceTemplates.SelectedIndex = 2
+                                 CType(Find(f, "btnPicNormalImport_FrontHair"), Button).PerformClick()
+                                 CType(Find(f, "btnPicMaskImport_FrontHair"), Button).PerformClick()
+                                 f.btnNext.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, Path.Combine(dir, "tvd.png"), Path.Combine(dir, "tvd_c.png"))
+                   For Each again In {False, True}
+                       If again Then Restart(w)
+                       ' Skin from the new TVD mask, hair from the TV mask left as it was.
+                       Assert.Equal({0, 2}, Resource("Male", "Kadokawa_FrontHair_p01").MaskColors.OrderBy(Function(m) m).ToArray())
+                   Next
+               End Sub)
+    End Sub
+
 End Class
