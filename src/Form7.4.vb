@@ -417,12 +417,13 @@ Partial Public Class Form7
                         ' Resources unless queued for deletion. Contains keeps each colour once.
                         For Each n2 As gen2FileInfo In new_manual_ressource.Files(n)
                             Dim mask_name As String = new_manual_ressource.Category & "_" & new_manual_ressource.Name & "_" & n2.Name & "_c.png"
+                            Dim mask_file As String = My.Application.Info.DirectoryPath & "\Resources\" & mask_name
                             Dim p As Integer = manual_dst_paths.IndexOf(mask_name)
                             Dim mask_pic As Image = Nothing
                             If p > -1 Then
                                 mask_pic = manual_src_pics(p)
-                            ElseIf Not resource_files_to_delete.Contains(My.Application.Info.DirectoryPath & "\Resources\" & mask_name) Then
-                                mask_pic = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & mask_name)
+                            ElseIf Not resource_files_to_delete.Contains(mask_file) Then
+                                mask_pic = GetImageFromStream(mask_file)
                             End If
                             If n2.hasMaskFile And Not mask_pic Is Nothing Then
                                 Dim colorlist As List(Of Integer) = GetMaskColorList(mask_pic)
