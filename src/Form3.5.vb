@@ -486,6 +486,7 @@ Partial Public Class Form3
             myCategories.RemoveAt(lstCategories.SelectedIndex + 1)
             ' Resources name their category, so a renamed category takes its resources along.
             If oldName <> tmp.Name Then
+                cmbResourceCategory.Items(lstCategories.SelectedIndex) = tmp.Name
                 RenameCategoryResources(oldName, tmp.Name)
                 UpdateResourceList()
             End If

@@ -168,7 +168,7 @@ Partial Public Class Form7
 
                 ' Files holds one collection per template, so it needs at least myTemplates.Count
                 ' entries. Each file's path is queued for deletion, plus its _c.png mask when it
-                ' has one.
+                ' has one, then the resource's icon when it has one.
                 For i As Integer = 1 To templateCount
                     For Each file As gen2FileInfo In resource.Files(i - 1)
                         Dim fileToRemove As String
@@ -177,6 +177,7 @@ Partial Public Class Form7
                         If file.hasMaskFile Then resource_files_to_delete.Add(fileToRemove & "_c.png")
                     Next
                 Next
+                If resource.hasIcon Then resource_files_to_delete.Add(My.Application.Info.DirectoryPath & "\Resources\" & resource.Category & "_" & resource.Name & "_icon.png")
                 myResources.RemoveAt(resource_list_id(item))
             Next
             InitializeManageResourcesPage()

@@ -387,6 +387,8 @@ Partial Public Class Form7
                     For n1 As Integer = 1 To manual_src_pics.Count
                         SaveImageToStream(manual_src_pics(n1 - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n1 - 1))
                     Next
+                    manual_src_pics = New List(Of Image)
+                    manual_dst_paths = New List(Of String)
                     myResources.Add(new_manual_ressource)
 
                     SaveAllChanges()
@@ -405,6 +407,8 @@ Partial Public Class Form7
                 For n As Integer = 1 To manual_src_pics.Count
                     SaveImageToStream(manual_src_pics(n - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n - 1))
                 Next
+                manual_src_pics = New List(Of Image)
+                manual_dst_paths = New List(Of String)
                 SaveAllChanges()
 
             Case -300 'Save changes to resource

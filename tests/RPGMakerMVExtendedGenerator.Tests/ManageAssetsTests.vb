@@ -139,6 +139,8 @@ Public Class ManageAssetsTests
                                  m.TabControl1.SelectedTab = m.TabPage4
                                  m.dataResources.Rows(0).Selected = True
                                  Assert.Equal("Man", m.dataResources.Rows(0).Cells(0).Value)
+                                 ' Updated unchanged, the resource stays under Man with its files: no question is asked.
+                                 m.btnUpdateResource.PerformClick()
                              End Sub)
                    Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_TV_Body.png")))
                    Assert.True(File.Exists(Res("Man_Kadokawa_Body_p01_TV_Body_c.png")))

@@ -42,6 +42,17 @@ Public Class WizardTests
         w.mnuModeAdvanced.PerformClick()
     End Sub
 
+    ''' <summary>Removes the resource at this row in the wizard's Manage resources, then Done.</summary>
+    Private Shared Sub RemoveResource(w As Form6, row As Integer)
+        Wizard(w, Sub(f)
+                      f.optManageResources.Checked = True
+                      f.btnNext.PerformClick()
+                      f.lsvResourceList.Items(row).Selected = True
+                      f.btnManageResourceDelete.PerformClick()
+                      f.btnNext.PerformClick()
+                  End Sub)
+    End Sub
+
     Private Shared Function Colour(c As Color) As Action(Of Form)
         Return Choosing(Of ColorDialog)(Sub(d) d.Color = c)
     End Function
@@ -433,6 +444,9 @@ Public Class WizardTests
                        w.lstCategory.SelectedIndex = 0
                        Assert.Equal(4, w.lstElements.Items.Count)
                    Next
+                   ' Removed at a later Done, it leaves none of its pictures: the manual add's are not written again.
+                   RemoveResource(w, myResources.Count - 1)
+                   Assert.Empty(Directory.GetFiles(MyPath & "Resources", "Male_Knight_*"))
                End Sub)
     End Sub
 
@@ -487,7 +501,7 @@ Public Class WizardTests
                        If again Then Restart(w)
                        Assert.Equal(kept, myResources.Select(Function(x) x.Category & "_" & x.Name).ToList())
                        For Each d In deleted
-                           Assert.Empty(Directory.GetFiles(MyPath & "Resources", d & "_*").Where(Function(p) Not p.EndsWith("_icon.png")))
+                           Assert.Empty(Directory.GetFiles(MyPath & "Resources", d & "_*"))
                        Next
                        Dim r = Resource("Male", "Kadokawa_Body_p01")
                        Assert.Equal({1, 0}, r.Files(0).Select(Function(fi) fi.MaskID).ToArray())
@@ -496,6 +510,9 @@ Public Class WizardTests
                        Assert.Equal(Color.Green.ToArgb(), pixel("FG_Body_2"))
                        Assert.Equal(Sample.Hair.ToArgb(), pixel("TV_Body_c"))
                    Next
+                   ' The edited resource removed at a later Done: neither its icon nor its edited pictures stay.
+                   RemoveResource(w, kept.IndexOf("Male_Kadokawa_Body_p01"))
+                   Assert.Empty(Directory.GetFiles(MyPath & "Resources", "Male_Kadokawa_Body_p01_*"))
                End Sub)
     End Sub
 
