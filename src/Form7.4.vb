@@ -384,11 +384,7 @@ Partial Public Class Form7
                     cpt_add_template += 1
                     NextTemplatePage()
                 Else
-                    For n1 As Integer = 1 To manual_src_pics.Count
-                        SaveImageToStream(manual_src_pics(n1 - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n1 - 1))
-                    Next
-                    manual_src_pics = New List(Of Image)
-                    manual_dst_paths = New List(Of String)
+                    SaveQueuedPictures()
                     myResources.Add(new_manual_ressource)
 
                     SaveAllChanges()
@@ -404,11 +400,7 @@ Partial Public Class Form7
                     resource_files_to_delete = New List(Of String)
                     Form6.NewCharacter()
                 End If
-                For n As Integer = 1 To manual_src_pics.Count
-                    SaveImageToStream(manual_src_pics(n - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n - 1))
-                Next
-                manual_src_pics = New List(Of Image)
-                manual_dst_paths = New List(Of String)
+                SaveQueuedPictures()
                 SaveAllChanges()
 
             Case -300 'Save changes to resource
@@ -554,6 +546,18 @@ Partial Public Class Form7
             Case Else
                 Form7_Load(sender, e)
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Writes the queued pictures into Resources\, each under its name in manual_dst_paths, then
+    ''' empties the queue so a later Done does not write them again.
+    ''' </summary>
+    Private Sub SaveQueuedPictures()
+        For n As Integer = 1 To manual_src_pics.Count
+            SaveImageToStream(manual_src_pics(n - 1), My.Application.Info.DirectoryPath & "\Resources\" & manual_dst_paths(n - 1))
+        Next
+        manual_src_pics = New List(Of Image)
+        manual_dst_paths = New List(Of String)
     End Sub
 
     ''' <summary>
