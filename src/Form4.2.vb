@@ -201,7 +201,11 @@ Public Class Form4
 
             strum_mem.Write(n, 0, w)
 
-            r = Image.FromStream(strum_mem)
+            ' Decoded from the start, into a copy that outlives the stream.
+            strum_mem.Position = 0
+            Using pic As Image = Image.FromStream(strum_mem)
+                r = New Bitmap(pic)
+            End Using
 
             strum_mem.Close()
         Else
@@ -349,6 +353,9 @@ Public Class Form4
 
                     ' on extrait le nom de la partie
                     Dim resource_part() As String = GetPartName(filedatas(1))
+                    ' A picture of an unknown subpart, or of no template (nor an icon), is skipped.
+                    If resource_part(0) Is Nothing Then Continue For
+                    If filedatas(0) <> "icon" AndAlso Not myTemplates.Exists(Function(t) t.Key = filedatas(0)) Then Continue For
 
                     ' on conserve le nom de la ress. de folder
                     ' ' puis le code de la subpart puis la suite du fichier
@@ -407,8 +414,8 @@ Public Class Form4
 
                         Dim templateid As Integer = -1
 
-                        ' The last template with a matching key wins. If none matches, templateid
-                        ' stays -1.
+                        ' The last template with a matching key wins; files of no template were
+                        ' skipped above.
                         For n = 1 To myTemplates.Count
                             If myTemplates(n - 1).Key = filedatas(0) Then
                                 templateid = n - 1
@@ -438,7 +445,7 @@ Public Class Form4
                                 file_new_name = datas.Category & "_" & datas.Name & "_" & def.Template & "_" & def.SubPart
                                 ' on a donc Template_Name = subpart_id_c
 
-                                Dim list_color_mask As List(Of Integer) = GetMaskColorList(Image.FromFile(file))
+                                Dim list_color_mask As List(Of Integer) = GetMaskColorList(GetImageFromStream(file))
 
 
                                 For Each intx In list_color_mask

@@ -93,6 +93,7 @@ Public Class Form8
                 MessageBox.Show("The selected picture does not match the dimension of the template. It should be " _
                                  + (w * w0).ToString + " x " + (h * h0).ToString + ".", _
                                 "Wrong dimensions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                img.Dispose()
             End If
 
         End If
@@ -138,6 +139,7 @@ Public Class Form8
                             GraphicsUnit.Pixel)
             graph.Dispose()
             final_bmp.Save(my_save_dialog.FileName, System.Drawing.Imaging.ImageFormat.Png)
+            If final_bmp IsNot picBG.Image Then final_bmp.Dispose()
             Close()
         End If
 

@@ -125,6 +125,7 @@ Public Class Form9
                 Else
                     MessageBox.Show("Please import a gradient file picture. It should be a 256 pixels wide picture, with 4-pixels high gradients.", "Wrong picture format", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
+                testpic.Dispose()
             Catch ex As Exception
                 ' Any load failure, such as a file that is not an image, ends up here.
                 MessageBox.Show("Please select a gradient PNG file only.", "Wrong file format", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -145,6 +146,7 @@ Public Class Form9
                         myColors.Add(new_gradient)
                     End If
                 Next
+                altered_bitmap.Dispose()
                 UpdateGradients()
 
                 lstColorsGradients.Items(lstColorsGradients.Items.Count - 1).Selected = True
@@ -203,7 +205,9 @@ Public Class Form9
 
             color1 = HSL_To_RGB(hsl1)
 
-            new_gradient_filler.FillRectangle(New SolidBrush(color1), New System.Drawing.Rectangle(int1, 0, 1, 4))
+            Using brush As New SolidBrush(color1)
+                new_gradient_filler.FillRectangle(brush, New System.Drawing.Rectangle(int1, 0, 1, 4))
+            End Using
         Next
         new_gradient_filler.Dispose()
 
