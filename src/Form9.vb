@@ -2,6 +2,14 @@ Public Class Form9
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
 
+        ' With no strip left there is nothing to write: gradients.png goes, and the generator
+        ' loads with none.
+        If myColors.Count = 0 Then
+            SafeDeleteFile(ResourcesPath() & "gradients.png")
+            Form6.GradientUpdate()
+            Me.Close()
+            Exit Sub
+        End If
         ' Each strip takes 4 rows of a 256-wide image. For example, 5 strips give 256×20.
         Dim outputbitmap As System.Drawing.Image = New System.Drawing.Bitmap(256, myColors.Count * 4)
         Dim temp_graphics = System.Drawing.Graphics.FromImage(outputbitmap)

@@ -453,12 +453,10 @@ Module Versioning_Data
     ''' Loads MV resources from data_mv.dat. Gradients are read from the MV resource folder.
     ''' </summary>
     Public Sub LoadDataMV_0_08()
-        Dim fs As System.IO.FileStream
-        fs = New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources_mv\gradients.png", IO.FileMode.Open)
-        Dim img As Image = Image.FromStream(fs)
-        fs.Close()
+        ' Colours saved with no strip left have no gradients.png: the generator loads with none.
+        Dim img As Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources_mv\gradients.png")
 
-        Dim GradientCount As Integer = Int(img.Height / 4)
+        Dim GradientCount As Integer = If(img Is Nothing, 0, Int(img.Height / 4))
 
         myColors = New List(Of Bitmap)
         For i As Integer = 1 To GradientCount

@@ -434,6 +434,16 @@ Public Class MVDialogTests
                        Assert.Equal(2, w.lstGradients.Items.Count)
                        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), myColors(0).GetPixel(255, 0).ToArgb())
                    Next
+                   ' The last strip removed too: no gradient is left, then or after a restart.
+                   Ui.Dialog(Of Form9)(w.mnuColors, Sub(f)
+                                                   f.lstColorsGradients.Items(0).Selected = True
+                                                   f.btnColorRemoveGradient.PerformClick()
+                                                   f.btnSave.PerformClick()
+                                               End Sub)
+                   For Each pass In {1, 2}
+                       If pass = 2 Then w = Restarted(w)
+                       Assert.Equal(1, w.lstGradients.Items.Count)
+                   Next
                End Sub)
     End Sub
 
