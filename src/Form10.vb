@@ -607,11 +607,11 @@ Public Class Form10
                         Dim cur_cat As String = Split(proc, "\")(1)
                         ' cur_part(0) becomes the resource's Part, and cur_part(1) goes into its
                         ' name and key. An unknown subpart gives no part name, and the file is
-                        ' skipped.
+                        ' skipped, as is a picture of no known template (nor an icon).
                         Dim cur_part() As String = GetPartName(item_info(1))
 
                         'Check if the subpart is usable by the generator
-                        If cur_part(0) IsNot Nothing Then
+                        If cur_part(0) IsNot Nothing AndAlso (item_info(0) = "icon" OrElse myTemplates.Exists(Function(t) t.Key = item_info(0))) Then
                             Dim ress_key As String = ""
                             If txtImportDirName.Text = "Generator" Then
                                 ress_key = cur_cat & "_Kadokawa_" & cur_part(1) & "_" & item_info(2)

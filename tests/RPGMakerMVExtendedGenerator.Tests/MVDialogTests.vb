@@ -76,10 +76,14 @@ Public Class MVDialogTests
         Return file
     End Function
 
-    ''' <summary>The sample folder with a Male TV picture of the subpart Hat, which no part lists.</summary>
+    ''' <summary>
+    ''' The sample folder with a Male TV picture of the subpart Hat, which no part lists, and one
+    ''' of the template XX, which is not there.
+    ''' </summary>
     Private Shared Function FolderWithAHat() As String
         Dim folder = GeneratorFolder()
         Picture(Path.Combine(folder, "TV", "Male", "TV_Hat_p01.png"), 144, 192, Ink)
+        Picture(Path.Combine(folder, "TV", "Male", "XX_Body_p01.png"), 144, 192, Ink)
         Return folder
     End Function
 
@@ -149,12 +153,13 @@ Public Class MVDialogTests
     End Sub
 
     <Fact>
-    Public Sub Form2SkipsPicturesOfAnUnknownSubpart()
+    Public Sub Form2SkipsPicturesOfAnUnknownSubpartOrTemplate()
         Ui.Run(Sub()
                    Dim w = Imported()
                    ImportThroughForm2(w, FolderWithAHat(), DialogResult.Yes)
                    Assert.Equal(5, myResources.Count)
                    Assert.Empty(ResourceFiles("Male_Kadokawa__"))
+                   Assert.Empty(ResourceFiles("Male_Kadokawa_Body_p01_XX"))
                End Sub)
     End Sub
 
@@ -276,13 +281,14 @@ Public Class MVDialogTests
     End Sub
 
     <Fact>
-    Public Sub Form10SkipsPicturesOfAnUnknownSubpart()
+    Public Sub Form10SkipsPicturesOfAnUnknownSubpartOrTemplate()
         Ui.Run(Sub()
                    Dim w = Imported()
                    Dim folder = FolderWithAHat()
                    Ui.Dialog(Of Form10)(w.mnuImportResources, Sub(f) ImportingFolder(f, folder))
                    Assert.Equal(10, myResources.Count)
                    Assert.Empty(ResourceFiles("Male_Pack__"))
+                   Assert.Empty(ResourceFiles("Male_Pack_Body_p01_XX"))
                End Sub)
     End Sub
 
