@@ -412,7 +412,7 @@ Public Class Form6
 
 
             Dim i As Integer
-            For i = 0 To colArr.Length - 5 Step 4
+            For i = 0 To colArr.Length - 4 Step 4
                 ' With Format32bppArgb the bytes sit in memory as B, G, R, A, so r holds blue and
                 ' b holds red. The plain average is symmetric, so gray is unaffected.
                 Dim r As Double = colArr(i)
@@ -462,7 +462,7 @@ Public Class Form6
 
 
             Dim i As Integer
-            For i = 0 To colArr.Length - 5 Step 4
+            For i = 0 To colArr.Length - 4 Step 4
                 ' Only pixels whose mask pixel has exactly mcol's blue, green and red are tinted,
                 ' and mask alpha is ignored.
                 If mcolArr(i) = mcol.B And mcolArr(i + 1) = mcol.G And mcolArr(i + 2) = mcol.R Then
@@ -696,6 +696,7 @@ Public Class Form6
                 Else
                     MessageBox.Show("Please import a gradient file picture. It should be a 256 pixels width picture, with 4-pixels high gradients.", "Wrong picture format", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
+                img.Dispose()
             Catch ex As Exception
                 MessageBox.Show("Please select a gradient PNG file only.", "Wrong file format", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
@@ -706,22 +707,23 @@ Public Class Form6
 
                 Dim iterations As Integer = Int(tmpImg.Height / 4)
 
-                Dim fs As FileStream = New FileStream(ResourcesPath & "gradients.png", FileMode.Open)
-                Dim tmpImg2 As Image = Image.FromStream(fs)
-                fs.Close()
+                Dim tmpImg2 As Image = GetImageFromStream(ResourcesPath & "gradients.png")
+                ' With no gradient left there is no gradients.png, and the new bands start it.
+                Dim oldHeight As Integer = If(tmpImg2 Is Nothing, 0, tmpImg2.Height)
 
                 ' New bands are appended below the existing ones, so a 256 x 20 gradients.png plus
                 ' three bands becomes 256 x 32.
-                Dim finalBmp As Bitmap = New Bitmap(256, tmpImg2.Height + 4 * iterations)
+                Dim finalBmp As Bitmap = New Bitmap(256, oldHeight + 4 * iterations)
                 Dim finalDrawing As Graphics = Graphics.FromImage(finalBmp)
-                finalDrawing.DrawImage(tmpImg2, New Point(0, 0))
+                If tmpImg2 IsNot Nothing Then finalDrawing.DrawImage(tmpImg2, New Point(0, 0))
                 Dim im As Integer = iterations
                 For i = 1 To im
                     'Afficher le i-ème (4 * i -3 à 4 * i + 1) de tmpImg au i -ème de finalBmp
-                    finalDrawing.DrawImage(tmpImg, New Rectangle(0, 4 * (i - 1) + tmpImg2.Height, 256, 4), New Rectangle(0, 4 * (i - 1), 256, 4), GraphicsUnit.Pixel)
+                    finalDrawing.DrawImage(tmpImg, New Rectangle(0, 4 * (i - 1) + oldHeight, 256, 4), New Rectangle(0, 4 * (i - 1), 256, 4), GraphicsUnit.Pixel)
                 Next
 
                 finalDrawing.Dispose()
+                tmpImg.Dispose()
                 SaveImageToStream(finalBmp, ResourcesPath & "gradients.png")
                 Versioning_Data.LoadGeneratorData()
                 LoadMaskColors()
@@ -753,10 +755,18 @@ Public Class Form6
                     Next
                 Next
 
+                ' With no gradient left there is no strip to write: gradients.png goes, and the
+                ' generator loads with none, as the wizard does.
+                If myColors.Count = 1 Then
+                    SafeDeleteFile(ResourcesPath & "gradients.png")
+                    Versioning_Data.LoadGeneratorData()
+                    LoadMaskColors()
+                    GeneratePicture()
+                    Exit Sub
+                End If
+
                 'Retirer du fichier d'images.
-                Dim fs As FileStream = New FileStream(ResourcesPath & "gradients.png", FileMode.Open)
-                Dim tmpImg2 As Image = Image.FromStream(fs)
-                fs.Close()
+                Dim tmpImg2 As Image = GetImageFromStream(ResourcesPath & "gradients.png")
                 ' Gradient k occupies rows 4(k - 1) to 4k - 1. With five gradients, removing 2
                 ' keeps rows 0-3 and moves rows 8-19 up to 4-15 in a 256 x 16 image.
                 Dim finalBmp As Bitmap = New Bitmap(256, 4 * (myColors.Count - 1))

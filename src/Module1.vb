@@ -36,23 +36,29 @@ Module Module1
                 Dim bmp As Image = New Bitmap(64, 64)
                 Dim gra As Graphics = Graphics.FromImage(bmp)
 
-                gra.DrawEllipse(New Pen(Brushes.Black, 3), New Rectangle(10, 10, 44, 44))
-                gra.DrawLine(New Pen(Brushes.Black, 3), New Point(10, 10), New Point(44, 44))
+                Using pen As New Pen(Brushes.Black, 3)
+                    gra.DrawEllipse(pen, New Rectangle(10, 10, 44, 44))
+                    gra.DrawLine(pen, New Point(10, 10), New Point(44, 44))
+                End Using
 
                 gra.Dispose()
 
                 SaveImageToStream(bmp, My.Application.Info.DirectoryPath & "\Resources\none.png")
+                bmp.Dispose()
             Case gen2Mode.MV
                 Directory.CreateDirectory(MyPath & "Resources_mv")
                 Dim bmp As Image = New Bitmap(64, 64)
                 Dim gra As Graphics = Graphics.FromImage(bmp)
 
-                gra.DrawEllipse(New Pen(Brushes.Black, 3), New Rectangle(10, 10, 44, 44))
-                gra.DrawLine(New Pen(Brushes.Black, 3), New Point(10, 10), New Point(44, 44))
+                Using pen As New Pen(Brushes.Black, 3)
+                    gra.DrawEllipse(pen, New Rectangle(10, 10, 44, 44))
+                    gra.DrawLine(pen, New Point(10, 10), New Point(44, 44))
+                End Using
 
                 gra.Dispose()
 
                 SaveImageToStream(bmp, My.Application.Info.DirectoryPath & "\Resources_mv\none.png")
+                bmp.Dispose()
         End Select
 
     End Sub
@@ -683,15 +689,14 @@ Module Module1
     End Sub
 
     ''' <summary>
-    ''' Returns Nothing when the file does not exist, instead of throwing.
+    ''' Returns Nothing when the file does not exist, instead of throwing. The picture reads from
+    ''' a copy of the file in memory, which stays open with it, so the file itself is free again.
     ''' </summary>
     Public Function GetImageFromStream(ByVal path As String) As Image
         If File.Exists(path) Then
-            Dim file As New FileStream(path, FileMode.Open, FileAccess.Read)
+            Dim file As New MemoryStream(IO.File.ReadAllBytes(path))
 
             Dim pic As Image = Image.FromStream(file)
-
-            file.Close()
 
             Return pic
         Else
@@ -725,6 +730,7 @@ Module Module1
                 If Not col.Contains(pcol) Then col.Add(pcol)
             Next
         Next
+        b.Dispose()
 
         ' This is built with FromArgb, not Color.White, because Color equality also compares
         ' known-colour names and GetPixel returns unnamed colours, so Color.White would never
@@ -751,6 +757,7 @@ Module Module1
                 If Not col.Contains(pcol) Then col.Add(pcol)
             Next
         Next
+        b.Dispose()
 
         Dim wcol As Color = Color.FromArgb(255, 255, 255, 255)
         If col.Contains(wcol) Then col.Remove(wcol)

@@ -64,14 +64,11 @@ Module Versioning_Data
     ''' flags, and no credits.
     ''' </summary>
     Public Sub LoadData_0_05()
-        Dim fs As System.IO.FileStream
-        fs = New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources\gradients.png", IO.FileMode.Open)
-        Dim img As Image = Image.FromStream(fs)
-        fs.Close()
+        Dim img As Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\gradients.png")
 
         ' Each gradient is a 256x4 strip stacked vertically. Int floors the count, so a
         ' 50-pixel-high image gives 12 gradients and ignores the last 2 rows.
-        Dim GradientCount As Integer = Int(img.Height / 4)
+        Dim GradientCount As Integer = If(img Is Nothing, 0, Int(img.Height / 4))
 
         myColors = New List(Of Bitmap)
         For i As Integer = 1 To GradientCount
@@ -85,6 +82,7 @@ Module Versioning_Data
 
             myColors.Add(GradientBitmap)
         Next
+        If img IsNot Nothing Then img.Dispose()
 
         Dim tempCount As Integer
         Dim catCount As Integer
@@ -328,6 +326,7 @@ Module Versioning_Data
 
             myColors.Add(GradientBitmap)
         Next
+        If img IsNot Nothing Then img.Dispose()
 
         Dim tempCount As Integer
         Dim catCount As Integer
@@ -453,12 +452,9 @@ Module Versioning_Data
     ''' Loads MV resources from data_mv.dat. Gradients are read from the MV resource folder.
     ''' </summary>
     Public Sub LoadDataMV_0_08()
-        Dim fs As System.IO.FileStream
-        fs = New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources_mv\gradients.png", IO.FileMode.Open)
-        Dim img As Image = Image.FromStream(fs)
-        fs.Close()
+        Dim img As Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources_mv\gradients.png")
 
-        Dim GradientCount As Integer = Int(img.Height / 4)
+        Dim GradientCount As Integer = If(img Is Nothing, 0, Int(img.Height / 4))
 
         myColors = New List(Of Bitmap)
         For i As Integer = 1 To GradientCount
@@ -470,6 +466,7 @@ Module Versioning_Data
 
             myColors.Add(GradientBitmap)
         Next
+        If img IsNot Nothing Then img.Dispose()
 
         Dim rscCount As Integer
 
@@ -687,7 +684,7 @@ Module Versioning_Data
 
             ' Unlike the Advanced check, this does not test for "v". It drops the first character
             ' whatever it is, e.g. "v0.08a" gives "0.08a".
-            Return Mid(generatorSave, 2, generatorSave.Length - 1)
+            Return Mid(generatorSave, 2)
         End Using
     End Function
 

@@ -6,8 +6,9 @@ Module Versioning_RXGC
             writer.WriteLine("v" & myVersion)
             writer.WriteLine(chara_data.Count.ToString)
             For Each chara_element In chara_data
-                writer.WriteLine(chara_element.Resource.Category)
-                writer.WriteLine(chara_element.Resource.Part)
+                ' Names from the element's indices, which an element with no resource keeps too.
+                writer.WriteLine(myCategories(chara_element.Category).Name)
+                writer.WriteLine(myParts(chara_element.Part).Name)
                 writer.WriteLine(chara_element.Index)
                 If Not chara_element.Resource.MaskColors Is Nothing Then
                     writer.WriteLine(chara_element.Resource.MaskColors.Count.ToString)
@@ -78,7 +79,7 @@ Module Versioning_RXGC
                     'New Version: No more load in the save files, empty resources
                     If resource_index > locResources.Count Or resource_index < 1 Then
                         charelem.Resource = Nothing
-                        charelem.Index = Nothing
+                        charelem.Index = -1
                         charelem.Colors = New List(Of Integer)
 
                         Dim lim As Integer = Val(reader.ReadLine)
@@ -195,7 +196,7 @@ Module Versioning_RXGC
                             Next
                         Else
                             charelem.Resource = Nothing
-                            charelem.Index = Nothing
+                            charelem.Index = -1
                             charelem.Colors = New List(Of Integer)
                             Dim lim As Integer = Val(reader.ReadLine)
                             'Add Colors

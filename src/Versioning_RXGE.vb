@@ -232,8 +232,8 @@ Module Versioning_RXGE
             Dim ms As System.IO.MemoryStream = New System.IO.MemoryStream
             ms.Write(bts, 0, dim1)
 
+            ' The picture reads from ms as long as it lives, so ms stays open.
             ret = Image.FromStream(ms)
-            ms.Close()
         Else
             ret = Nothing
         End If

@@ -29,6 +29,13 @@ Public Class CharacterTests
                    Assert.Equal({1, 0, 1}, chara_data.Take(3).Select(Function(c) c.FileID).ToArray())
                    Assert.Equal(2, chara_data(0).Colors(0))
                    Assert.Equal(1, chara_data(2).Colors(0))
+
+                   ' An element whose resource is gone keeps its category and part through a save.
+                   Dim kept = Path.Combine(Scratch(), "kept.rxgc")
+                   IO.File.WriteAllLines(file, {"v" & myVersion, "1", "Male", "Body", "7", "0", "0"})
+                   Versioning_RXGC.SaveCharacterData(kept, Versioning_RXGC.LoadCharacterData(file))
+                   Assert.Equal({"Male", "Body"}, IO.File.ReadLines(kept).Skip(2).Take(2).ToArray())
+                   Assert.Null(Versioning_RXGC.LoadCharacterData(kept).Single().Resource.Name)
                End Sub)
     End Sub
 

@@ -65,6 +65,18 @@ Public Class MainWindowTests
                    Assert.Equal(8, strips.Height)
                    ' Gradient 2 (blue) moved up to the first strip.
                    Assert.Equal(Color.FromArgb(0, 0, 255).ToArgb(), CType(strips, Bitmap).GetPixel(255, 0).ToArgb())
+
+                   ' Removing the last gradient leaves none, and a gradient can be added again.
+                   For Each count In {2, 1}
+                       w.lstGradients.Items(1).Selected = True
+                       w.btnRemoveColor.PerformClick()
+                       Assert.Equal(count, w.lstGradients.Items.Count)
+                   Next
+                   Assert.False(File.Exists(MyPath & "Resources_mv\gradients.png"))
+                   Ui.Answer(Path.Combine(dir, "one.png"))
+                   w.btnAddCustomColor.PerformClick()
+                   Assert.Equal(2, w.lstGradients.Items.Count)
+                   Assert.Equal(4, GetImageFromStream(MyPath & "Resources_mv\gradients.png").Height)
                End Sub)
     End Sub
 
@@ -76,6 +88,7 @@ Public Class MainWindowTests
                    Assert.Equal(gen2Mode.Advanced, generatorMode)
                    Assert.False(w.grpGenerator.Visible)
                    Assert.Equal(0, w.lstCategory.Items.Count)
+                   Assert.Empty(myMasksColors)
                    Assert.True(File.Exists(Path.Combine(MyPath, "Resources", "none.png")))
 
                    Dim folder = GeneratorFolder()
