@@ -232,7 +232,8 @@ Module Versioning_RXGE
             Dim ms As System.IO.MemoryStream = New System.IO.MemoryStream
             ms.Write(bts, 0, dim1)
 
-            ' The picture reads from ms as long as it lives, so ms stays open.
+            ' The picture reads from ms, from its start, as long as it lives, so ms stays open.
+            ms.Position = 0
             ret = Image.FromStream(ms)
         Else
             ret = Nothing
