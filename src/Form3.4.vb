@@ -586,13 +586,18 @@ Partial Public Class Form3
                         ' "Category_ResourceName_FileName.png". A mask file, if any, sits next to
                         ' it with "_c.png" in place of ".png".
                         Dim oldName As String = My.Application.Info.DirectoryPath & "\Resources\" & myResources(ri - 1).Category & "_" & myResources(ri - 1).Name & "_" & crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).Name
-                        Dim newName As String = myResources(ri - 1).Category & "_" & myResources(ri - 1).Name & "_" & finfo.Name
-                        ' RenameFile takes the full old path but only a bare new name, so newName
-                        ' carries no folder. It throws if a file with the new name already exists.
-                        My.Computer.FileSystem.RenameFile(oldName & ".png", newName & ".png")
+                        Dim newName As String = My.Application.Info.DirectoryPath & "\Resources\" & myResources(ri - 1).Category & "_" & myResources(ri - 1).Name & "_" & finfo.Name
+                        ' A stale file left under the new name gives way (unless it is the same file,
+                        ' the key changing only in case), and a picture not imported yet has nothing
+                        ' to move. File.Move, unlike RenameFile, also takes a change of case alone.
+                        If Not String.Equals(oldName, newName, StringComparison.OrdinalIgnoreCase) Then
+                            SafeDeleteFile(newName & ".png")
+                            SafeDeleteFile(newName & "_c.png")
+                        End If
+                        If File.Exists(oldName & ".png") Then File.Move(oldName & ".png", newName & ".png")
 
-                        If finfo.hasMaskFile Then
-                            My.Computer.FileSystem.RenameFile(oldName & "_c.png", newName & "_c.png")
+                        If finfo.hasMaskFile And File.Exists(oldName & "_c.png") Then
+                            File.Move(oldName & "_c.png", newName & "_c.png")
                         End If
                     Next
 

@@ -86,7 +86,7 @@ Partial Public Class Form3
     End Sub
     Private Sub UpdatePartData()
         btnPartUp.Enabled = lstParts.SelectedIndex > 0
-        btnPartDown.Enabled = lstParts.SelectedIndex < lstParts.Items.Count - 1
+        btnPartDown.Enabled = lstParts.SelectedIndex > -1 And lstParts.SelectedIndex < lstParts.Items.Count - 1
 
         If lstParts.SelectedIndex = -1 Then
             txtPartName.Text = ""
@@ -410,6 +410,8 @@ Partial Public Class Form3
             grpMaskData.Text = "Mask file"
             lstFileMask.Visible = False
             pnlMask.Visible = True
+            btnImportMaskFile.Visible = True
+            btnRemoveMaskFile.Visible = True
             btnImportMaskFile.Enabled = False
             btnRemoveMaskFile.Enabled = False
             picFile.Image = Nothing
@@ -564,6 +566,21 @@ Partial Public Class Form3
         If lstMask.SelectedIndices.Count > 0 Then
             Dim mask_id As Integer = lstMask.SelectedIndices(0)
             myMasksColors.RemoveAt(mask_id)
+            ' Files and resources name masks by index: a file of the removed mask gets none, and
+            ' the masks after it move down one.
+            For Each rc As gen2Resource In myResources
+                For Each fl As List(Of gen2FileInfo) In rc.Files
+                    For k As Integer = 0 To fl.Count - 1
+                        Dim fi As gen2FileInfo = fl(k)
+                        If fi.MaskID >= mask_id Then fi.MaskID = If(fi.MaskID = mask_id, -1, fi.MaskID - 1)
+                        fl(k) = fi
+                    Next
+                Next
+                rc.MaskColors.Remove(mask_id)
+                For k As Integer = 0 To rc.MaskColors.Count - 1
+                    If rc.MaskColors(k) > mask_id Then rc.MaskColors(k) -= 1
+                Next
+            Next
             UpdateMaskList()
             If lstMask.Items.Count > mask_id Then
                 lstMask.SelectedIndices.Clear()

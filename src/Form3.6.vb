@@ -33,9 +33,9 @@ Partial Public Class Form3
                 Next
                 Dim myOldPart As gen2Part
                 myOldPart = myParts(lstParts.SelectedIndex)
-                ' Resources are rewritten only when the name or folder differs. Files of removed
-                ' subparts are pruned only inside this branch.
-                If myOldPart.Folder <> myNewPart.Folder Or myOldPart.Name <> myNewPart.Name Then
+                ' Resources are rewritten only when the name or folder differs or a subpart was
+                ' removed. Files of removed subparts are pruned only inside this branch.
+                If myOldPart.Folder <> myNewPart.Folder Or myOldPart.Name <> myNewPart.Name Or myOldPart.Subparts.Except(myNewPart.Subparts).Any() Then
                     Dim resCount As Integer = myResources.Count
                     For j = resCount To 1 Step -1
                         Dim myRes As gen2Resource = myResources.Item(j - 1)
@@ -455,8 +455,12 @@ Partial Public Class Form3
         ' Requires the part to have at least one subpart; Subparts(0) throws on an empty list.
         myFile.SubPart = myPart.Subparts(0)
         ' The number is the file count plus one, e.g. with two files in this template the new name
-        ' is Key_SubPart_3.
-        myFile.Name = myTemp.Key & "_" & myPart.Subparts(0) & "_" & (myRes.Files(cmbFileTemplate.SelectedIndex).Count + 1).ToString
+        ' is Key_SubPart_3, or the next number that no file of the template ends with.
+        Dim fileNumber As Integer = myRes.Files(cmbFileTemplate.SelectedIndex).Count + 1
+        While myRes.Files(cmbFileTemplate.SelectedIndex).Exists(Function(f) f.Name.EndsWith("_" & fileNumber.ToString))
+            fileNumber += 1
+        End While
+        myFile.Name = myTemp.Key & "_" & myPart.Subparts(0) & "_" & fileNumber.ToString
         myRes.Files(cmbFileTemplate.SelectedIndex).Add(myFile)
         myResources.Insert(dataResources.SelectedRows.Item(0).Index, myRes)
         myResources.RemoveAt(dataResources.SelectedRows.Item(0).Index + 1)
@@ -489,7 +493,7 @@ Partial Public Class Form3
         GC.Collect()
         If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & ".png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & ".png")
         If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & ".png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & ".png")
-        File.Copy(My.Application.Info.DirectoryPath & "\Resources\" & "temp.png", My.Application.Info.DirectoryPath & "\Resources\" & newfilename & ".png")
+        If Not picFile.Image Is Nothing Then File.Copy(My.Application.Info.DirectoryPath & "\Resources\" & "temp.png", My.Application.Info.DirectoryPath & "\Resources\" & newfilename & ".png")
         If myTemp.Coloring = gen2TemplateColoring.Mask Then
             If Not picMaskFile.Image Is Nothing Then
                 myFile.hasMaskFile = True
@@ -533,7 +537,8 @@ Partial Public Class Form3
                     myFile = myRes.Files(k - 1)(m - 1)
                     If myFile.hasMaskFile Then
                         newfilename = myCat.Name & "_" & myRes.Name & "_" & myFile.Name
-                        Dim ReadMaskList As List(Of Integer) = GetMaskColorList(GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png"))
+                        ' A file whose mask picture is not imported yet has no colours to read.
+                        Dim ReadMaskList As List(Of Integer) = If(File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png"), GetMaskColorList(GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")), New List(Of Integer))
                         For Each item In ReadMaskList
                             If Not totalMaskID.Contains(item) Then totalMaskID.Add(item)
                         Next

@@ -64,6 +64,8 @@ Partial Public Class Form3
             End If
             ' The icon file is named category_name_icon.png.
             Dim tIcon As String = tResource.Category & "_" & tResource.Name & "_icon.png"
+            ' A renamed or recategorized resource leaves no icon under its old name.
+            If tIcon <> tCat & "_" & tName & "_icon.png" Then SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tCat & "_" & tName & "_icon.png")
             If picIcon.Image IsNot Nothing Then
                 SaveImageToStream(picIcon.Image, My.Application.Info.DirectoryPath & "\Resources\" & tIcon)
                 tResource.hasIcon = True

@@ -54,6 +54,13 @@ Public Class ManageAssetsTests
         Ui.Run(Sub()
                    Dim w = Advanced()
                    Manage(w, Sub(m)
+                                 ' A file whose picture is not imported yet, and a stale picture left
+                                 ' under the name that the key change gives.
+                                 m.TabControl1.SelectedTab = m.TabPage4
+                                 m.cmbFileTemplate.SelectedIndex = 1
+                                 m.btnAddFile.PerformClick()
+                                 Picture(Res("Male_Kadokawa_Body_p01_TW_Body.png"), 144, 192, Color.Black)
+                                 m.TabControl1.SelectedTab = m.TabPage1
                                  m.btnAddTemplate.PerformClick()
                                  Assert.Equal("New template (Key1) - 100 × 100", m.lstTemplates.Text)
                                  m.lstTemplates.SelectedIndex = 1
@@ -204,8 +211,12 @@ Public Class ManageAssetsTests
                                  Ui.Answer(DialogResult.Yes)
                                  m.btnUpdatePart.PerformClick()
                              End Sub)
+                   ' The files of the removed subpart go with it.
+                   Assert.False(File.Exists(Res("Male_Kadokawa_Body_p01_SV_body.png")))
+                   Assert.False(File.Exists(Res("Male_Kadokawa_Body_p01_SV_body_c.png")))
                    For i = 1 To 2
                        Assert.Equal({"Body", "Scar"}, myParts(0).Subparts.ToArray())
+                       Assert.Empty(myResources(0).Files(3))
                        Assert.Equal(New Point(4, 8), myTemplates(2).ElementsPerSheet)
                        Pick(w, "Male", "Body")
                        ' The side view drew its body as "body", which is gone from its drawing order.
@@ -271,10 +282,15 @@ Public Class ManageAssetsTests
                                  Assert.Equal(26, m.lstFileMask.Items.Count)
                                  m.lstFileMask.Items(25).Selected = True
                                  m.btnUpdateFileData.PerformClick()
+                                 ' A mask before the ones the files use goes: theirs move down one.
+                                 m.TabControl1.SelectedTab = m.TabPage3
+                                 m.lstMask.Items(10).Selected = True
+                                 m.btnRemoveMask.PerformClick()
                              End Sub)
                    For i = 1 To 2
-                       Assert.Equal(25, myMasksColors.Count)
-                       Assert.Equal(Color.FromArgb(10, 200, 30).ToArgb(), myMasksColors(24).RGB.ToArgb())
+                       Assert.Equal(24, myMasksColors.Count)
+                       Assert.Equal(Color.FromArgb(10, 200, 30).ToArgb(), myMasksColors(23).RGB.ToArgb())
+                       Assert.Equal({23, 0}, myResources(0).MaskColors.ToArray())
                        Pick(w, "Male", "Body")
                        Assert.Equal(2, w.lstColors.Items.Count)
                        ' Colour 1 is the face's mask colour, the first one its files use.
@@ -315,6 +331,16 @@ Public Class ManageAssetsTests
                                  m.btnImportFile.PerformClick()
                                  m.btnImportMaskFile.PerformClick()
                                  m.btnUpdateFileData.PerformClick()
+                                 ' Two files with no picture yet: the second is updated as it is.
+                                 m.btnAddFile.PerformClick()
+                                 m.btnAddFile.PerformClick()
+                                 m.btnUpdateFileData.PerformClick()
+                                 Assert.False(File.Exists(Res("Female_Bob_TV_FrontHair_3.png")))
+                                 ' With the middle file gone, a new one takes a name of its own.
+                                 m.lstResourceFiles.SelectedIndex = 1
+                                 m.btnRemoveFile.PerformClick()
+                                 m.btnAddFile.PerformClick()
+                                 Assert.Equal(3, m.lstResourceFiles.Items.Cast(Of String).Distinct().Count())
                              End Sub)
                    Assert.True(File.Exists(Res("Female_Bob_icon.png")))
                    Assert.True(File.Exists(Res("Female_Bob_TV_FrontHair1_1_c.png")))
@@ -352,6 +378,7 @@ Public Class ManageAssetsTests
                                  m.btnUpdateResource.PerformClick()
                                  Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_SV_body.png")))
                                  Assert.True(File.Exists(Res("Female_Old_icon.png")))
+                                 Assert.False(File.Exists(Res("Female_Kadokawa_Body_p01_icon.png")))
                                  Ui.Answer(DialogResult.Yes)
                                  m.btnRemoveResource.PerformClick()
                              End Sub)
