@@ -148,7 +148,9 @@ Partial Public Class Form7
                 For i As Integer = 1 To myMasksColors.Count
                     Dim newbmp As Image = New Bitmap(16, 16)
                     Dim g As Graphics = Graphics.FromImage(newbmp)
-                    g.FillRectangle(New SolidBrush(myMasksColors(i - 1).RGB), New Rectangle(0, 0, 16, 16))
+                    Using b As New SolidBrush(myMasksColors(i - 1).RGB)
+                        g.FillRectangle(b, New Rectangle(0, 0, 16, 16))
+                    End Using
                     g.Dispose()
                     imlMaskFile.Images.Add(newbmp)
                 Next
@@ -452,6 +454,7 @@ Partial Public Class Form7
                 btnRem.Enabled = True
             Else
                 MessageBox.Show("The selected picture does not match the dimension of the " & myTemplates(lstEditResourceTemplates.SelectedIndex).Name & " template. It should be " & myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Width.ToString & " x " & myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Height.ToString & ".", "Wrong dimensions", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                pic_tmp.Dispose()
             End If
         End If
     End Sub

@@ -132,6 +132,7 @@ Partial Public Class Form7
                 Else
                     MessageBox.Show("The selected picture does not match the dimension of the " & myTemplates(lstEditResourceTemplates.SelectedIndex).Name & " template. " &
                                     "It should be " & myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Width.ToString & " x " & myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Height.ToString & ".", "Wrong dimensions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    src_image.Dispose()
                 End If
             End If
         End With
@@ -216,6 +217,7 @@ Partial Public Class Form7
                 Else
                     MessageBox.Show("The selected picture does not match the dimension of the " & myTemplates(lstEditResourceTemplates.SelectedIndex).Name & " template. " &
                                     "It should be " & myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Width.ToString & " x " & myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Height.ToString & ".", "Wrong dimensions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    src_image.Dispose()
                 End If
             End If
         End With

@@ -187,6 +187,7 @@ Partial Public Class Form7
                 Next
                 g.Dispose()
                 SaveImageToStream(palette_image, My.Application.Info.DirectoryPath & "\Resources\gradients.png")
+                palette_image.Dispose()
                 SaveAllChanges()
 
             Case 300 'Edit Categories
@@ -430,9 +431,9 @@ Partial Public Class Form7
                         Next
                     Else
                         For Each n2 As gen2FileInfo In new_manual_ressource.Files(n)
-                            ' Unlike the manual add page, a MaskID of -1 is also recorded here.
+                            ' As on the manual add page, a MaskID of -1 (no mask) is not recorded.
                             Dim tempColor As Integer = n2.MaskID
-                            If Not new_manual_ressource.MaskColors.Contains(tempColor) Then new_manual_ressource.MaskColors.Add(tempColor)
+                            If Not new_manual_ressource.MaskColors.Contains(tempColor) And tempColor > -1 Then new_manual_ressource.MaskColors.Add(tempColor)
                         Next
                     End If
                 Next

@@ -728,6 +728,7 @@ Partial Public Class Form7
                     MessageBox.Show("Please import a gradient file picture. It should be a 256 pixels wide picture, with 4-pixels high gradients.", _
                                     "Wrong picture format", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
+                gradientFile.Dispose()
 
             Catch ex As Exception
                 MessageBox.Show("Please select a gradient PNG file only.", _
@@ -758,6 +759,7 @@ Partial Public Class Form7
                     If IsGradientFileNew(gradientSliver) Then myColors.Add(gradientSliver)
 
                 Next
+                gradientFile.Dispose()
 
                 UpdateGradients()
                 lstColorsGradients.Items.Item(lstColorsGradients.Items.Count - 1).Selected = True

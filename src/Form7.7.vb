@@ -504,6 +504,10 @@ Partial Public Class Form7
 
                 'Files
                 ReDim newressource.Files(myTemplates.Count - 1)
+                ' Local templates that no ticked package template fills keep an empty list.
+                For i As Integer = 1 To myTemplates.Count
+                    newressource.Files(i - 1) = New List(Of gen2FileInfo)
+                Next
                 ' The package's file blocks follow its own templates: the i-th ticked template's
                 ' block is read at its package index k and stored at the translated local
                 ' template index.

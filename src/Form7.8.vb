@@ -109,9 +109,11 @@ Partial Public Class Form7
                         ' Takes the gender folder: "SV\Male\" gives "Male".
                         Dim resCategory As String = Split(elt, "\")(1)
                         Dim part() As String = GetPartName(registry(1))
-                        ' GetPartName must return at least two entries, or the file is skipped.
-                        ' Entry 0 becomes res.Part, and entry 1 goes into the name and the key.
-                        If Not part.Count < 2 Then
+                        ' GetPartName must return a part (its entries stay Nothing for an unknown
+                        ' subpart), or the file is skipped. Entry 0 becomes res.Part, and entry 1
+                        ' goes into the name and the key. A file whose segment 0 is neither "icon"
+                        ' nor a template key is skipped too.
+                        If Not part.Count < 2 And part(0) IsNot Nothing And (registry(0) = "icon" Or myTemplates.Exists(Function(t) t.Key = registry(0))) Then
                             '*        Recuperation de la ressource
                             '   - creation de l'index de ressource
                             Dim resKey As String = ""
@@ -182,9 +184,9 @@ Partial Public Class Form7
                                 fileInfo.SubPart = registry(1)
                                 ' Trouver l'indice du template
                                 Dim tplCpt As Integer = -1
-                                ' The last template with a matching key wins. The key must exist
-                                ' in myTemplates, or tplCpt stays -1 for the Files(tplCpt) calls
-                                ' below.
+                                ' The last template with a matching key wins. The key exists in
+                                ' myTemplates (checked above), so tplCpt is set for the
+                                ' Files(tplCpt) calls below.
                                 For cpt As Integer = 1 To myTemplates.Count
                                     If myTemplates(cpt - 1).Key = registry(0) Then
                                         tplCpt = cpt - 1

@@ -178,7 +178,9 @@ Partial Public Class Form7
         For k As Integer = 1 To myMasksColors.Count
             Dim new_image As Image = New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(new_image)
-            g.FillRectangle(New SolidBrush(myMasksColors.Item(k - 1).RGB), New Rectangle(0, 0, 16, 16))
+            Using b As New SolidBrush(myMasksColors.Item(k - 1).RGB)
+                g.FillRectangle(b, New Rectangle(0, 0, 16, 16))
+            End Using
             g.Dispose()
             Me.imlMaskFile.Images.Add(new_image)
         Next
@@ -389,6 +391,7 @@ Partial Public Class Form7
                                 myTemplates.Item(selected_templates(cpt_add_template)).Dimension.Width.ToString & " x " & _
                                 myTemplates.Item(selected_templates(cpt_add_template)).Dimension.Height.ToString & ".", _
                                  "Wrong dimensions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                new_img.Dispose()
             End If
         End If
     End Sub

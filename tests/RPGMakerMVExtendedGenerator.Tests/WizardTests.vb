@@ -348,6 +348,25 @@ Public Class WizardTests
                        w.lstCategory.SelectedIndex = 0
                        Assert.Equal(4, w.lstElements.Items.Count)
                    Next
+                   ' Imported again and exported before Done: it has a file list, empty, for TVD too.
+                   Dim reexported = Path.Combine(Scratch(), "again.rxge")
+                   Wizard(w, Sub(f)
+                                 f.btnNext.PerformClick()
+                                 f.optImportRXGE.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnImportRXGESelectFile.PerformClick()
+                                 f.chkImportRXGETemplates.SetItemChecked(2, False)
+                                 f.btnImportRXGEStart.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 f.btnBack.PerformClick()
+                                 f.optExportResourcesTemplates.Checked = True
+                                 f.btnNext.PerformClick()
+                                 f.btnExportSelectNone.PerformClick()
+                                 f.chkExportResources.SetItemChecked(f.chkExportResources.Items.IndexOf("Male - Kadokawa_Body_p01-2"), True)
+                                 f.btnExport.PerformClick()
+                                 f.btnNext.PerformClick()
+                             End Sub, rxge, DialogResult.OK, reexported, DialogResult.OK)
+                   Assert.Empty(Versioning_RXGE.LoadExportPackage(reexported).ressources.Single().Files(2))
                End Sub)
     End Sub
 
@@ -357,6 +376,9 @@ Public Class WizardTests
                    Dim w = Imported()
                    Dim folder = GeneratorFolder()
                    Dim name = Path.GetFileName(folder)
+                   ' Pictures named after no template, or after a subpart of no part, are left out.
+                   Picture(Path.Combine(folder, "TV", "Male", "Preview_Body_p01.png"), 144, 192, Color.Gray)
+                   Picture(Path.Combine(folder, "TV", "Male", "TV_Hat_p01.png"), 144, 192, Color.Gray)
                    Wizard(w, Sub(f)
                                  f.btnNext.PerformClick()
                                  f.optImportFolder.Checked = True
@@ -379,6 +401,7 @@ Public Class WizardTests
                        Assert.Equal("Me", r.Credits)
                        Assert.True(r.hasIcon)
                        Assert.True(File.Exists(Path.Combine(MyPath, "Resources", "Male_" & name & "_Body_p01_TV_Body_c.png")))
+                       Assert.False(File.Exists(Path.Combine(MyPath, "Resources", "Male_" & name & "_Body_p01_Preview_Body.png")))
                        w.lstCategory.SelectedIndex = 0
                        Assert.Equal(5, w.lstElements.Items.Count)
                    Next
