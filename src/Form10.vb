@@ -611,7 +611,7 @@ Public Class Form10
                         Dim cur_part() As String = GetPartName(item_info(1))
 
                         'Check if the subpart is usable by the generator
-                        If cur_part(0) IsNot Nothing AndAlso (item_info(0) = "icon" OrElse myTemplates.Exists(Function(t) t.Key = item_info(0))) Then
+                        If cur_part(0) IsNot Nothing AndAlso IsIconOrTemplateKey(item_info(0)) Then
                             Dim ress_key As String = ""
                             If txtImportDirName.Text = "Generator" Then
                                 ress_key = cur_cat & "_Kadokawa_" & cur_part(1) & "_" & item_info(2)

@@ -159,7 +159,7 @@ Public Class Form2
                         If test2.Count >= 3 Then
                             Dim partName As String() = GetPartName(test2(1))
                             ' A picture of no known template (nor an icon) is skipped too.
-                            If partName(0) IsNot Nothing AndAlso (test2(0) = "icon" OrElse myTemplates.Exists(Function(t) t.Key = test2(0))) Then
+                            If partName(0) IsNot Nothing AndAlso IsIconOrTemplateKey(test2(0)) Then
                                 'We have the important information to continue
                                 Dim key As String = categoryName + "_Kadokawa_" + partName(1) + "_" + test2(2)
                                 Dim mynewResources As gen2Resource

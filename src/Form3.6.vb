@@ -509,7 +509,7 @@ Partial Public Class Form3
                 Next
             Else
                 myFile.hasMaskFile = False
-                If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png") Then File.Delete(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png")
+                SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & oldfilename & "_c.png")
                 If File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png") Then Kill(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")
             End If
         ElseIf myTemp.Coloring = gen2TemplateColoring.SubFiles Then
@@ -538,7 +538,8 @@ Partial Public Class Form3
                     If myFile.hasMaskFile Then
                         newfilename = myCat.Name & "_" & myRes.Name & "_" & myFile.Name
                         ' A file whose mask picture is not imported yet has no colours to read.
-                        Dim ReadMaskList As List(Of Integer) = If(File.Exists(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png"), GetMaskColorList(GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")), New List(Of Integer))
+                        Dim MaskPicture As Image = GetImageFromStream(My.Application.Info.DirectoryPath & "\Resources\" & newfilename & "_c.png")
+                        Dim ReadMaskList As List(Of Integer) = If(MaskPicture Is Nothing, New List(Of Integer), GetMaskColorList(MaskPicture))
                         For Each item In ReadMaskList
                             If Not totalMaskID.Contains(item) Then totalMaskID.Add(item)
                         Next

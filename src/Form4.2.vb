@@ -355,7 +355,7 @@ Public Class Form4
                     Dim resource_part() As String = GetPartName(filedatas(1))
                     ' A picture of an unknown subpart, or of no template (nor an icon), is skipped.
                     If resource_part(0) Is Nothing Then Continue For
-                    If filedatas(0) <> "icon" AndAlso Not myTemplates.Exists(Function(t) t.Key = filedatas(0)) Then Continue For
+                    If Not IsIconOrTemplateKey(filedatas(0)) Then Continue For
 
                     ' on conserve le nom de la ress. de folder
                     ' ' puis le code de la subpart puis la suite du fichier

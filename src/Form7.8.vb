@@ -113,7 +113,7 @@ Partial Public Class Form7
                         ' subpart), or the file is skipped. Entry 0 becomes res.Part, and entry 1
                         ' goes into the name and the key. A file whose segment 0 is neither "icon"
                         ' nor a template key is skipped too.
-                        If Not part.Count < 2 And part(0) IsNot Nothing And (registry(0) = "icon" Or myTemplates.Exists(Function(t) t.Key = registry(0))) Then
+                        If Not part.Count < 2 And part(0) IsNot Nothing And IsIconOrTemplateKey(registry(0)) Then
                             '*        Recuperation de la ressource
                             '   - creation de l'index de ressource
                             Dim resKey As String = ""

@@ -983,4 +983,12 @@ Module Module1
 
     End Function
 
+    ''' <summary>
+    ''' True when a picture name's first segment is "icon" or a template's key. The folder imports
+    ''' skip any other picture, since no template's file list could hold it.
+    ''' </summary>
+    Public Function IsIconOrTemplateKey(segment As String) As Boolean
+        Return segment = "icon" OrElse myTemplates.Exists(Function(t) t.Key = segment)
+    End Function
+
 End Module
