@@ -359,7 +359,6 @@ Public Class Form6
                                             Next
                                         Else
                                             If locList.Item(j - 1).MaskID > -1 Then
-                                                Dim MaskCol As Color
                                                 ' FinalColor stays 0, leaving the image untinted,
                                                 ' unless a mask color slot matches MaskID. When
                                                 ' several match, the last one wins.
