@@ -219,8 +219,8 @@ Public Class Form6
         locResources = New List(Of gen2Resource)
         For Each currFile In myResources
 
-            Dim CorrectStep1 As Boolean = CBool(currFile.Category = currCategory.Name)
-            Dim CorrectStep2 As Boolean = CBool(currFile.Part = currPart.Name)
+            Dim CorrectStep1 As Boolean = (currFile.Category = currCategory.Name)
+            Dim CorrectStep2 As Boolean = (currFile.Part = currPart.Name)
 
             If CorrectStep1 And CorrectStep2 Then
 
