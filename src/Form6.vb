@@ -94,13 +94,11 @@ Public Class Form6
         ' image n - 1, which is myColors(n - 1). chara_data color slots store these ids.
         lstGradients.Items.Add("Default color")
 
-        Dim tmpImg As Bitmap
         Dim i As Integer
 
         For i = 1 To myColors.Count
             lstGradients.Items.Add("Color " & i.ToString, i - 1)
-            tmpImg = myColors(i - 1)
-            imlColors.Images.Add(tmpImg)
+            imlColors.Images.Add(myColors(i - 1))
         Next
 
         lstGradients.EndUpdate()
@@ -715,8 +713,7 @@ Public Class Form6
                 Dim finalBmp As Bitmap = New Bitmap(256, oldHeight + 4 * iterations)
                 Dim finalDrawing As Graphics = Graphics.FromImage(finalBmp)
                 If tmpImg2 IsNot Nothing Then finalDrawing.DrawImage(tmpImg2, New Point(0, 0))
-                Dim im As Integer = iterations
-                For i = 1 To im
+                For i = 1 To iterations
                     'Afficher le i-ème (4 * i -3 à 4 * i + 1) de tmpImg au i -ème de finalBmp
                     finalDrawing.DrawImage(tmpImg, New Rectangle(0, 4 * (i - 1) + oldHeight, 256, 4), New Rectangle(0, 4 * (i - 1), 256, 4), GraphicsUnit.Pixel)
                 Next
