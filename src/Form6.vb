@@ -937,8 +937,7 @@ Public Class Form6
     End Sub
 
     Private Sub mnuCHeckUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCHeckUpdates.Click
-        Dim code As Boolean = IsUpdateSiteAvailable()
-        If code Then
+        If IsUpdateSiteAvailable() Then
             Dim servVers As String = GetServerVersion()
             ' Any text difference counts as a new version; the strings are not compared for order.
             If servVers <> myVersion Then
