@@ -152,10 +152,10 @@ Public Class Form6
         Dim bmp As Image = New Bitmap(64, 64)
         Dim drawing As Graphics = Graphics.FromImage(bmp)
 
-        ' &H2C is 44, so the circle spans 10 to 54 and the line ends at (44, 44) inside the 64x64
+        ' The circle spans 10 to 54 and the line ends at (44, 44) inside the 64x64
         ' icon.
-        drawing.DrawEllipse(New Pen(Brushes.Black, 3), New Rectangle(10, 10, &H2C, &H2C))
-        drawing.DrawLine(New Pen(Brushes.Black, 3), New Point(10, 10), New Point(&H2C, &H2C))
+        drawing.DrawEllipse(New Pen(Brushes.Black, 3), New Rectangle(10, 10, 44, 44))
+        drawing.DrawLine(New Pen(Brushes.Black, 3), New Point(10, 10), New Point(44, 44))
         ' Disposing the Graphics first completes the drawing before the bitmap is saved.
         drawing.Dispose()
 
