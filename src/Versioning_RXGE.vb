@@ -9,7 +9,7 @@ Module Versioning_RXGE
 
     Private Function GetRXGESaveVersion(ByVal path As String) As String
         Dim isRXGEPackage As Boolean = False
-        Dim locPackage As String = ""
+        Dim locVersion As String = ""
         Using fs As New System.IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
             Using reader1 As New System.IO.BinaryReader(fs)
                 Dim check1 As UInt32 = reader1.ReadUInt32
@@ -19,14 +19,14 @@ Module Versioning_RXGE
                         Dim check3 As UInt32 = reader1.ReadUInt32
                         If check3 = UInt32.MaxValue Then
                             isRXGEPackage = True
-                            locPackage = reader1.ReadString
+                            locVersion = reader1.ReadString
                         End If
                     End If
                 End If
             End Using
         End Using
         If isRXGEPackage Then
-            Return locPackage
+            Return locVersion
         Else
             Return "0.05"
         End If
