@@ -80,7 +80,7 @@ Module Versioning_RXGE
                             Dim mColor As gen3Mask
                             mColor.AffectAll = False
                             mColor.Name = "Unnamed"
-                            Dim old As Byte = reader.ReadByte
+                            Dim a As Byte = reader.ReadByte
                             Dim r As Byte = reader.ReadByte
                             Dim g As Byte = reader.ReadByte
                             Dim b As Byte = reader.ReadByte
