@@ -1150,9 +1150,9 @@ Public Class Form10
         Select Case key_template
 
             Case "icon"
-                ' allOk is set True when a check fails and the step must stop; False means carry
+                ' checkFailed is set True when a check fails and the step must stop; False means carry
                 ' on.
-                Dim allOk As Boolean = False
+                Dim checkFailed As Boolean = False
                 ' Name and credits are trimmed before the checks and before being stored.
                 Dim cur_ress_name As String = Trim(txtAddManualResourceName.Text)
                 Dim cur_ress_credits As String = Trim(txtAddManualCredits.Text)
@@ -1163,29 +1163,29 @@ Public Class Form10
                     ' Names are compared case-sensitively across all resources, whatever their
                     ' category or part.
                     If ress.Name = cur_ress_name Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("There is already a resource with this name, please use another one.", "Name already exists", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit For
                     End If
 
                 Next
 
-                If allOk = False Then
+                If checkFailed = False Then
 
                     If cur_ress_name = "" And cur_ress_credits = "" Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("You need to specify a name for the ressource, as well as the credits.", "Name and credits unspecified", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
 
                     If cur_ress_name = "" Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("You need to specify a name for the ressource.", "Name unspecified", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
 
                     If cur_ress_credits = "" Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("You need to specify the credits for the ressource.", "Credits unspecified", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
@@ -1194,12 +1194,12 @@ Public Class Form10
                         ' The icon is optional. Without it, hasIcon is False and no icon file is
                         ' queued.
                         If MessageBox.Show("You didn't select an icon for the resource. Do you want to continue ?", "Icon missing", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
-                            allOk = True
+                            checkFailed = True
                             Exit Sub
                         End If
                     End If
 
-                    If allOk = False Then
+                    If checkFailed = False Then
 
                         new_ress.Name = cur_ress_name
                         new_ress.Credits = cur_ress_credits
