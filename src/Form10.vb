@@ -285,13 +285,13 @@ Public Class Form10
 
                 'Check category
                 Dim cat_id As Integer = -1
-                Dim cat_ress_id As Boolean = False
+                Dim cat_found As Boolean = False
                 Dim main_ress_cat As String = the_ress.Category
                 ' The loop does not exit early. If several categories share the name, the last one
                 ' wins; the same holds for parts below.
                 For a = 1 To myCategories.Count
                     If myCategories.Item(a - 1).Name = main_ress_cat Then
-                        cat_ress_id = True
+                        cat_found = True
                         cat_id = a - 1
                     End If
                 Next
@@ -299,17 +299,17 @@ Public Class Form10
                 'Check part
                 Dim main_ress_part As String = the_ress.Part
                 Dim part_id As Integer = -1
-                Dim part_ress_id As Boolean = False
+                Dim part_found As Boolean = False
                 For a = 1 To myParts.Count
                     If myParts.Item(a - 1).Name = main_ress_part Then
-                        part_ress_id = True
+                        part_found = True
                         part_id = a - 1
                     End If
                 Next
 
                 ' A resource whose category or part is unknown locally is skipped without a
                 ' message.
-                If cat_ress_id = True And part_ress_id = True Then
+                If cat_found = True And part_found = True Then
 
                     Dim new_ress As gen2Resource
                     new_ress.Category = main_ress_cat
