@@ -459,15 +459,15 @@ Public Class Form10
 
     Private Sub btnImportDirBrowse_Click(sender As Object, e As EventArgs) Handles btnImportDirBrowse.Click
 
-        Dim ofdSelectRXGEFile As New FolderBrowserDialog
-        ofdSelectRXGEFile.ShowNewFolderButton = False
-        ofdSelectRXGEFile.Description = "Select a folder with files organized like RPG Maker MV Generator"
-        If ofdSelectRXGEFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If CheckImportDirValidity(ofdSelectRXGEFile.SelectedPath) Then
-                txtImportDirFolder.Text = ofdSelectRXGEFile.SelectedPath
+        Dim fbdSelectImportDir As New FolderBrowserDialog
+        fbdSelectImportDir.ShowNewFolderButton = False
+        fbdSelectImportDir.Description = "Select a folder with files organized like RPG Maker MV Generator"
+        If fbdSelectImportDir.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If CheckImportDirValidity(fbdSelectImportDir.SelectedPath) Then
+                txtImportDirFolder.Text = fbdSelectImportDir.SelectedPath
                 ' The default name is the folder name with spaces replaced, e.g. "My Pack" gives
                 ' "My_Pack".
-                txtImportDirName.Text = Replace(System.IO.Path.GetFileName(ofdSelectRXGEFile.SelectedPath), " ", "_")
+                txtImportDirName.Text = Replace(System.IO.Path.GetFileName(fbdSelectImportDir.SelectedPath), " ", "_")
                 ' Start needs both a valid folder and non-blank credits.
                 btnImportDirStart.Enabled = (Trim(txtImportDirCredits.Text) <> "")
             Else
