@@ -69,8 +69,8 @@ Public Class Form10
         ' SelectedIndexChanged and refreshes the parts and resources. At least one category is
         ' required; with none, index 0 throws.
         cmbCategories.Items.Clear()
-        For Each ress In myCategories
-            cmbCategories.Items.Add(ress.Name)
+        For Each cat In myCategories
+            cmbCategories.Items.Add(cat.Name)
         Next
         cmbCategories.EndUpdate()
         cmbCategories.SelectedIndex = 0
