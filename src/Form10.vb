@@ -403,15 +403,13 @@ Public Class Form10
 
                             'Save file
                             If the_ress.Pics(a - 1)(b - 1) IsNot Nothing Then
-                                Dim f As String = pic_path
-                                If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                                SaveImageToStream(the_ress.Pics(a - 1)(b - 1), f)
+                                If System.IO.File.Exists(pic_path) = True Then System.IO.File.Delete(pic_path)
+                                SaveImageToStream(the_ress.Pics(a - 1)(b - 1), pic_path)
                             End If
 
                             If the_ress.MaskPics(a - 1)(b - 1) IsNot Nothing Then
-                                Dim f As String = mask_path
-                                If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                                SaveImageToStream(the_ress.MaskPics(a - 1)(b - 1), f)
+                                If System.IO.File.Exists(mask_path) = True Then System.IO.File.Delete(mask_path)
+                                SaveImageToStream(the_ress.MaskPics(a - 1)(b - 1), mask_path)
                             End If
 
                             new_ress.Files(template_list(a - 1)).Add(r2)
