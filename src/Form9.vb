@@ -140,12 +140,12 @@ Public Class Form9
             End Try
 
             If pass Then
-                Dim altered_bitmap = System.Drawing.Image.FromFile(dialog.FileName)
+                Dim gradient_file = System.Drawing.Image.FromFile(dialog.FileName)
                 ' Produces one strip per 4 rows. For example, a height of 12 gives 3 strips.
-                For int1 = 1 To CInt(Int(altered_bitmap.Height / 4))
+                For int1 = 1 To CInt(Int(gradient_file.Height / 4))
                     Dim new_gradient = New System.Drawing.Bitmap(256, 4)
                     Dim new_gradient_filler = System.Drawing.Graphics.FromImage(new_gradient)
-                    new_gradient_filler.DrawImage(altered_bitmap, New System.Drawing.Rectangle(0, 0, 256, 4), New System.Drawing.Rectangle(0, 4 * (int1 - 1), 256, 4), GraphicsUnit.Pixel)
+                    new_gradient_filler.DrawImage(gradient_file, New System.Drawing.Rectangle(0, 0, 256, 4), New System.Drawing.Rectangle(0, 4 * (int1 - 1), 256, 4), GraphicsUnit.Pixel)
                     new_gradient_filler.Dispose()
 
                     ' Also skips repeats inside the same file, because myColors grows during the
@@ -154,7 +154,7 @@ Public Class Form9
                         myColors.Add(new_gradient)
                     End If
                 Next
-                altered_bitmap.Dispose()
+                gradient_file.Dispose()
                 UpdateGradients()
 
                 lstColorsGradients.Items(lstColorsGradients.Items.Count - 1).Selected = True
