@@ -279,8 +279,8 @@ Public Class Form9
     ''' </summary>
     Private Function IsGradientFileNew(gradient_pic As System.Drawing.Bitmap) As Boolean
         Dim pass = True
-        For Each gradientsite In myColors
-            If gradientsite.GetPixel(127, 1) = gradient_pic.GetPixel(127, 1) Then
+        For Each gradient In myColors
+            If gradient.GetPixel(127, 1) = gradient_pic.GetPixel(127, 1) Then
                 pass = False
             End If
         Next
