@@ -229,7 +229,7 @@ Public Class Form9
     ''' </summary>
     Private Sub lstColorsGradients_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstColorsGradients.SelectedIndexChanged
 
-        Dim byrule = True
+        Dim single_selection = True
 
         If lstColorsGradients.SelectedIndices.Count = 1 Then
             If lstColorsGradients.SelectedIndices(0) > -1 Then
@@ -237,13 +237,13 @@ Public Class Form9
                 btnColorGradientUp.Enabled = lstColorsGradients.SelectedIndices(0) > 0
                 btnColorGradientDown.Enabled = lstColorsGradients.SelectedIndices(0) < lstColorsGradients.Items.Count - 1
             Else
-                byrule = False
+                single_selection = False
             End If
         Else
-            byrule = False
+            single_selection = False
         End If
 
-        If Not byrule Then
+        If Not single_selection Then
             btnColorGradientDown.Enabled = False
             btnColorGradientUp.Enabled = False
 
