@@ -692,8 +692,8 @@ Public Class Form10
 
                                         'Mask file
                                         f_name = cur_ress.Category & "_" & cur_ress.Name & "_" & info.Template & "_" & info.SubPart
-                                        Dim maskcolor_id As List(Of Integer) = GetMaskColorList(GetImageFromStream(f))
-                                        For Each mask_color In maskcolor_id
+                                        Dim maskcolor_ids As List(Of Integer) = GetMaskColorList(GetImageFromStream(f))
+                                        For Each mask_color In maskcolor_ids
                                             If Not cur_ress.MaskColors.Contains(mask_color) Then cur_ress.MaskColors.Add(mask_color)
                                         Next
                                         System.IO.File.Copy(f, myExecFolder & f_name & "_c.png", True)
