@@ -69,8 +69,8 @@ Public Class Form10
         ' SelectedIndexChanged and refreshes the parts and resources. At least one category is
         ' required; with none, index 0 throws.
         cmbCategories.Items.Clear()
-        For Each ress In myCategories
-            cmbCategories.Items.Add(ress.Name)
+        For Each cat In myCategories
+            cmbCategories.Items.Add(cat.Name)
         Next
         cmbCategories.EndUpdate()
         cmbCategories.SelectedIndex = 0
@@ -285,13 +285,13 @@ Public Class Form10
 
                 'Check category
                 Dim cat_id As Integer = -1
-                Dim cat_ress_id As Boolean = False
+                Dim cat_found As Boolean = False
                 Dim main_ress_cat As String = the_ress.Category
                 ' The loop does not exit early. If several categories share the name, the last one
                 ' wins; the same holds for parts below.
                 For a = 1 To myCategories.Count
                     If myCategories.Item(a - 1).Name = main_ress_cat Then
-                        cat_ress_id = True
+                        cat_found = True
                         cat_id = a - 1
                     End If
                 Next
@@ -299,17 +299,17 @@ Public Class Form10
                 'Check part
                 Dim main_ress_part As String = the_ress.Part
                 Dim part_id As Integer = -1
-                Dim part_ress_id As Boolean = False
+                Dim part_found As Boolean = False
                 For a = 1 To myParts.Count
                     If myParts.Item(a - 1).Name = main_ress_part Then
-                        part_ress_id = True
+                        part_found = True
                         part_id = a - 1
                     End If
                 Next
 
                 ' A resource whose category or part is unknown locally is skipped without a
                 ' message.
-                If cat_ress_id = True And part_ress_id = True Then
+                If cat_found = True And part_found = True Then
 
                     Dim new_ress As gen2Resource
                     new_ress.Category = main_ress_cat
@@ -403,15 +403,13 @@ Public Class Form10
 
                             'Save file
                             If the_ress.Pics(a - 1)(b - 1) IsNot Nothing Then
-                                Dim f As String = pic_path
-                                If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                                SaveImageToStream(the_ress.Pics(a - 1)(b - 1), f)
+                                If System.IO.File.Exists(pic_path) = True Then System.IO.File.Delete(pic_path)
+                                SaveImageToStream(the_ress.Pics(a - 1)(b - 1), pic_path)
                             End If
 
                             If the_ress.MaskPics(a - 1)(b - 1) IsNot Nothing Then
-                                Dim f As String = mask_path
-                                If System.IO.File.Exists(f) = True Then System.IO.File.Delete(f)
-                                SaveImageToStream(the_ress.MaskPics(a - 1)(b - 1), f)
+                                If System.IO.File.Exists(mask_path) = True Then System.IO.File.Delete(mask_path)
+                                SaveImageToStream(the_ress.MaskPics(a - 1)(b - 1), mask_path)
                             End If
 
                             new_ress.Files(template_list(a - 1)).Add(r2)
@@ -459,15 +457,15 @@ Public Class Form10
 
     Private Sub btnImportDirBrowse_Click(sender As Object, e As EventArgs) Handles btnImportDirBrowse.Click
 
-        Dim ofdSelectRXGEFile As New FolderBrowserDialog
-        ofdSelectRXGEFile.ShowNewFolderButton = False
-        ofdSelectRXGEFile.Description = "Select a folder with files organized like RPG Maker MV Generator"
-        If ofdSelectRXGEFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If CheckImportDirValidity(ofdSelectRXGEFile.SelectedPath) Then
-                txtImportDirFolder.Text = ofdSelectRXGEFile.SelectedPath
+        Dim fbdSelectImportDir As New FolderBrowserDialog
+        fbdSelectImportDir.ShowNewFolderButton = False
+        fbdSelectImportDir.Description = "Select a folder with files organized like RPG Maker MV Generator"
+        If fbdSelectImportDir.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If CheckImportDirValidity(fbdSelectImportDir.SelectedPath) Then
+                txtImportDirFolder.Text = fbdSelectImportDir.SelectedPath
                 ' The default name is the folder name with spaces replaced, e.g. "My Pack" gives
                 ' "My_Pack".
-                txtImportDirName.Text = Replace(System.IO.Path.GetFileName(ofdSelectRXGEFile.SelectedPath), " ", "_")
+                txtImportDirName.Text = Replace(System.IO.Path.GetFileName(fbdSelectImportDir.SelectedPath), " ", "_")
                 ' Start needs both a valid folder and non-blank credits.
                 btnImportDirStart.Enabled = (Trim(txtImportDirCredits.Text) <> "")
             Else
@@ -694,8 +692,8 @@ Public Class Form10
 
                                         'Mask file
                                         f_name = cur_ress.Category & "_" & cur_ress.Name & "_" & info.Template & "_" & info.SubPart
-                                        Dim maskcolor_id As List(Of Integer) = GetMaskColorList(GetImageFromStream(f))
-                                        For Each mask_color In maskcolor_id
+                                        Dim maskcolor_ids As List(Of Integer) = GetMaskColorList(GetImageFromStream(f))
+                                        For Each mask_color In maskcolor_ids
                                             If Not cur_ress.MaskColors.Contains(mask_color) Then cur_ress.MaskColors.Add(mask_color)
                                         Next
                                         System.IO.File.Copy(f, myExecFolder & f_name & "_c.png", True)
@@ -1150,9 +1148,9 @@ Public Class Form10
         Select Case key_template
 
             Case "icon"
-                ' allOk is set True when a check fails and the step must stop; False means carry
+                ' checkFailed is set True when a check fails and the step must stop; False means carry
                 ' on.
-                Dim allOk As Boolean = False
+                Dim checkFailed As Boolean = False
                 ' Name and credits are trimmed before the checks and before being stored.
                 Dim cur_ress_name As String = Trim(txtAddManualResourceName.Text)
                 Dim cur_ress_credits As String = Trim(txtAddManualCredits.Text)
@@ -1163,29 +1161,29 @@ Public Class Form10
                     ' Names are compared case-sensitively across all resources, whatever their
                     ' category or part.
                     If ress.Name = cur_ress_name Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("There is already a resource with this name, please use another one.", "Name already exists", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit For
                     End If
 
                 Next
 
-                If allOk = False Then
+                If checkFailed = False Then
 
                     If cur_ress_name = "" And cur_ress_credits = "" Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("You need to specify a name for the ressource, as well as the credits.", "Name and credits unspecified", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
 
                     If cur_ress_name = "" Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("You need to specify a name for the ressource.", "Name unspecified", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
 
                     If cur_ress_credits = "" Then
-                        allOk = True
+                        checkFailed = True
                         MessageBox.Show("You need to specify the credits for the ressource.", "Credits unspecified", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
@@ -1194,12 +1192,12 @@ Public Class Form10
                         ' The icon is optional. Without it, hasIcon is False and no icon file is
                         ' queued.
                         If MessageBox.Show("You didn't select an icon for the resource. Do you want to continue ?", "Icon missing", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
-                            allOk = True
+                            checkFailed = True
                             Exit Sub
                         End If
                     End If
 
-                    If allOk = False Then
+                    If checkFailed = False Then
 
                         new_ress.Name = cur_ress_name
                         new_ress.Credits = cur_ress_credits
