@@ -573,11 +573,11 @@ Partial Public Class Form3
                         finfo.SubPart = crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).SubPart
                         finfo.Template = tpl.Key
                         'We also remove the KEY_ prior to the subpart name which serves to prevent collision.
-                        Dim [cstr]() As String = Split(crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).Name, "_")
+                        Dim nameParts() As String = Split(crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).Name, "_")
                         finfo.Name = tpl.Key
 
-                        For i As Integer = 1 To [cstr].Count - 1
-                            finfo.Name &= "_" & [cstr](i)
+                        For i As Integer = 1 To nameParts.Count - 1
+                            finfo.Name &= "_" & nameParts(i)
                         Next
 
                         newFilesArray.Add(finfo)
