@@ -194,23 +194,23 @@ Partial Public Class Form3
     End Sub
 
     Private Sub btnUpdateTemplatePriority_Click(sender As Object, e As EventArgs) Handles btnUpdateTemplatePriority.Click
-        Dim myCatIndex As Integer = lstTemplatePriority.SelectedIndex
-        Dim newTemplate As gen2Template = myTemplates.Item(myCatIndex)
+        Dim myTemplateIndex As Integer = lstTemplatePriority.SelectedIndex
+        Dim newTemplate As gen2Template = myTemplates.Item(myTemplateIndex)
         newTemplate.Priorities = New List(Of String)
         ' The order of lstTemplateSubParts becomes the template's priority order.
         For j = 1 To lstTemplateSubParts.Items.Count
             newTemplate.Priorities.Add(lstTemplateSubParts.Items(j - 1).ToString)
         Next
         ' Write-back pattern: insert the edited template, then remove the old one now at
-        ' myCatIndex + 1.
-        myTemplates.Insert(myCatIndex, newTemplate)
-        myTemplates.RemoveAt(myCatIndex + 1)
-        Dim lstCount As Integer = myTemplates(myCatIndex).Priorities.Count
+        ' myTemplateIndex + 1.
+        myTemplates.Insert(myTemplateIndex, newTemplate)
+        myTemplates.RemoveAt(myTemplateIndex + 1)
+        Dim lstCount As Integer = myTemplates(myTemplateIndex).Priorities.Count
         ' Singular label for exactly one priority; zero and many use "priorities".
         If lstCount = 1 Then
-            lstTemplatePriority.Items(myCatIndex) = myTemplates(myCatIndex).Name & " (1 priority)"
+            lstTemplatePriority.Items(myTemplateIndex) = myTemplates(myTemplateIndex).Name & " (1 priority)"
         Else
-            lstTemplatePriority.Items(myCatIndex) = myTemplates(myCatIndex).Name & " (" & lstCount.ToString & " priorities)"
+            lstTemplatePriority.Items(myTemplateIndex) = myTemplates(myTemplateIndex).Name & " (" & lstCount.ToString & " priorities)"
         End If
     End Sub
 
