@@ -227,11 +227,9 @@ Partial Public Class Form3
         If dataResources.SelectedRows.Count > 0 And cmbFileTemplate.SelectedIndex > -1 Then
             ' The cmbFileTemplate index selects this resource's file list for that template.
             Dim rc As gen2Resource = myResources(dataResources.SelectedRows(0).Index)
-            Dim tpl As Integer = cmbFileTemplate.SelectedIndex
 
-            For Each finfo As gen2FileInfo In rc.Files(tpl)
-                Dim txt As String = finfo.Name
-                lstResourceFiles.Items.Add(txt)
+            For Each finfo As gen2FileInfo In rc.Files(cmbFileTemplate.SelectedIndex)
+                lstResourceFiles.Items.Add(finfo.Name)
             Next
 
         End If
