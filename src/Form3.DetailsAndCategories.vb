@@ -78,8 +78,7 @@ Partial Public Class Form3
         lstParts.BeginUpdate()
         ' Check each part whose index is in the category's Parts. lstParts positions must match
         ' myParts indices.
-        Dim cnt As Integer = lstParts.Items.Count
-        For i As Integer = 1 To cnt
+        For i As Integer = 1 To lstParts.Items.Count
             lstParts.SetItemChecked(i - 1, tmp.Parts.Contains(i - 1))
         Next
         lstParts.EndUpdate()

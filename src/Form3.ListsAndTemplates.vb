@@ -140,10 +140,9 @@ Partial Public Class Form3
 
         If cmbResourceCategory.SelectedIndex > -1 Then
             Dim ct As gen2Category = myCategories(cmbResourceCategory.SelectedIndex)
-            Dim PartCount As Integer = ct.Parts.Count
             ' A category's Parts holds indices into myParts, so cmbResourcePart item i is the part
             ' at ct.Parts(i), not myParts(i).
-            For i As Integer = 1 To PartCount
+            For i As Integer = 1 To ct.Parts.Count
                 Dim pt As gen2Part = myParts(ct.Parts(i - 1))
                 cmbResourcePart.Items.Add(pt.Name)
             Next
@@ -163,9 +162,7 @@ Partial Public Class Form3
         ' lstMask.
         lstFileMask.Items.Add("None")
 
-        Dim MaskCount As Integer = myMasksColors.Count
-
-        For i As Integer = 1 To MaskCount
+        For i As Integer = 1 To myMasksColors.Count
             Dim Preview As System.Drawing.Image = New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(Preview)
 

@@ -36,17 +36,14 @@ Partial Public Class Form3
                 ' Resources are rewritten only when the name or folder differs or a subpart was
                 ' removed. Files of removed subparts are pruned only inside this branch.
                 If myOldPart.Folder <> myNewPart.Folder Or myOldPart.Name <> myNewPart.Name Or myOldPart.Subparts.Except(myNewPart.Subparts).Any() Then
-                    Dim resCount As Integer = myResources.Count
-                    For j = resCount To 1 Step -1
+                    For j = myResources.Count To 1 Step -1
                         Dim myRes As gen2Resource = myResources.Item(j - 1)
                         If myRes.Part = myOldPart.Name Then
                             myRes.Part = myNewPart.Name
-                            Dim tempcount As Integer = myTemplates.Count
-                            For h = 1 To tempcount
-                                Dim fileCount As Integer = myResources.Item(j - 1).Files(h - 1).Count
+                            For h = 1 To myTemplates.Count
                                 ' Counts down so RemoveAt does not shift the entries still to be
                                 ' visited.
-                                For k = fileCount To 1 Step -1
+                                For k = myResources.Item(j - 1).Files(h - 1).Count To 1 Step -1
                                     Dim myFileInfo As gen2FileInfo = myResources.Item(j - 1).Files(h - 1).Item(k - 1)
                                     ' File names are built as TemplateKey_SubPart_Number, so
                                     ' element 1 is the subpart, e.g. "T1_arm_3" gives "arm". This

@@ -49,9 +49,8 @@ Partial Public Class Form3
 
                 ' Expects one file list in Files for each template, indexed from 0.
                 For i As Integer = 1 To myTemplates.Count 'For each template
-                    Dim tCount As Integer = tResource.Files(i - 1).Count
                     ':Removing all the files related to the template
-                    For j As Integer = tCount To 1 Step -1
+                    For j As Integer = tResource.Files(i - 1).Count To 1 Step -1
                         Dim tFilename As String = tCat & "_" & tName & "_" & tResource.Files(i - 1)(j - 1).Name
                         'Deleting the files
                         SafeDeleteFile(My.Application.Info.DirectoryPath & "\Resources\" & tFilename & ".png")
@@ -100,9 +99,8 @@ Partial Public Class Form3
         tResource = myResources(dataResources.SelectedRows(0).Index)
 
         For i As Integer = 1 To myTemplates.Count 'For each template
-            Dim tCount As Integer = tResource.Files(i - 1).Count
             ':Removing all the files related to the template
-            For j As Integer = tCount To 1 Step -1
+            For j As Integer = tResource.Files(i - 1).Count To 1 Step -1
 
                 Dim tFilename As String = tResource.Category & "_" & tResource.Name & "_" & tResource.Files(i - 1)(j - 1).Name
 
