@@ -140,10 +140,9 @@ Partial Public Class Form3
 
         If cmbResourceCategory.SelectedIndex > -1 Then
             Dim ct As gen2Category = myCategories(cmbResourceCategory.SelectedIndex)
-            Dim PartCount As Integer = ct.Parts.Count
             ' A category's Parts holds indices into myParts, so cmbResourcePart item i is the part
             ' at ct.Parts(i), not myParts(i).
-            For i As Integer = 1 To PartCount
+            For i As Integer = 1 To ct.Parts.Count
                 Dim pt As gen2Part = myParts(ct.Parts(i - 1))
                 cmbResourcePart.Items.Add(pt.Name)
             Next
@@ -163,9 +162,7 @@ Partial Public Class Form3
         ' lstMask.
         lstFileMask.Items.Add("None")
 
-        Dim MaskCount As Integer = myMasksColors.Count
-
-        For i As Integer = 1 To MaskCount
+        For i As Integer = 1 To myMasksColors.Count
             Dim Preview As System.Drawing.Image = New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(Preview)
 
@@ -227,11 +224,9 @@ Partial Public Class Form3
         If dataResources.SelectedRows.Count > 0 And cmbFileTemplate.SelectedIndex > -1 Then
             ' The cmbFileTemplate index selects this resource's file list for that template.
             Dim rc As gen2Resource = myResources(dataResources.SelectedRows(0).Index)
-            Dim tpl As Integer = cmbFileTemplate.SelectedIndex
 
-            For Each finfo As gen2FileInfo In rc.Files(tpl)
-                Dim txt As String = finfo.Name
-                lstResourceFiles.Items.Add(txt)
+            For Each finfo As gen2FileInfo In rc.Files(cmbFileTemplate.SelectedIndex)
+                lstResourceFiles.Items.Add(finfo.Name)
             Next
 
         End If
@@ -573,11 +568,11 @@ Partial Public Class Form3
                         finfo.SubPart = crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).SubPart
                         finfo.Template = tpl.Key
                         'We also remove the KEY_ prior to the subpart name which serves to prevent collision.
-                        Dim [cstr]() As String = Split(crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).Name, "_")
+                        Dim nameParts() As String = Split(crc.Files(lstTemplates.SelectedIndex)(fileindex - 1).Name, "_")
                         finfo.Name = tpl.Key
 
-                        For i As Integer = 1 To [cstr].Count - 1
-                            finfo.Name &= "_" & [cstr](i)
+                        For i As Integer = 1 To nameParts.Count - 1
+                            finfo.Name &= "_" & nameParts(i)
                         Next
 
                         newFilesArray.Add(finfo)
