@@ -96,8 +96,8 @@ Public Class Form4
                         strmb.Write(myTemplates(i).Dimension.Width)
                         strmb.Write(myTemplates(i).Dimension.Height)
                         strmb.Write(myTemplates(i).Priorities.Count)
-                        For Each speudopriority As String In myTemplates(i).Priorities
-                            strmb.Write(speudopriority)
+                        For Each priority As String In myTemplates(i).Priorities
+                            strmb.Write(priority)
                         Next
                         ' Coloring is written as a 4-byte integer.
                         strmb.Write(CInt(myTemplates(i).Coloring))
@@ -326,7 +326,7 @@ Public Class Form4
         subdirectories.Add("Variation\Female\")
 
 
-        Dim oi As New Collection
+        Dim resource_indexes As New Collection
 
         For Each str As String In subdirectories
             Dim s As String = txtFolder.Text & "\" & str
@@ -364,9 +364,9 @@ Public Class Form4
                     ' ici on doit chercher à savoir s'il y a une last une nouvelle resource
                     Dim lastrress As Integer = -1
                     Dim datas As gen2Resource
-                    If oi.Contains(resource_name) Then
+                    If resource_indexes.Contains(resource_name) Then
                         ' on choppe l'id de la ress dans addressources
-                        lastrress = oi(resource_name)
+                        lastrress = resource_indexes(resource_name)
 
                         ' on prépare la ress.
                         datas = addResources(lastrress)
@@ -382,13 +382,12 @@ Public Class Form4
                         ' templates, indexes 0 to 3 exist. Files is indexed by position in
                         ' myTemplates.
                         datas.Files = New List(Of gen2FileInfo)(myTemplates.Count) {}
-                        Dim BB As Integer = datas.Files.Count
-                        For i = 1 To BB
+                        For i = 1 To datas.Files.Count
                             datas.Files(i - 1) = New List(Of gen2FileInfo)
                         Next
 
                         ' ici on va dire que le fichier a déjà été traité
-                        oi.Add(oi.Count.ToString, resource_name)
+                        resource_indexes.Add(resource_indexes.Count.ToString, resource_name)
 
                     End If
 
@@ -496,7 +495,7 @@ Public Class Form4
                         addResources.Add(datas)
                     Else
                         ' This replaces the entry at lastrress with datas, keeping its position so
-                        ' the indexes stored in oi stay valid.
+                        ' the indexes stored in resource_indexes stay valid.
                         addResources.Insert(lastrress, datas)
                         addResources.RemoveAt(lastrress + 1)
                     End If
