@@ -859,8 +859,8 @@ Public Class Form6
         locExportGraphics.DrawImage(picPreview.Image, New Rectangle(0, 0, currExport.PicArea.Width, currExport.PicArea.Height), currExport.PicArea, GraphicsUnit.Pixel)
         locExportGraphics.Dispose()
 
-        Form8.GetTemplate(myTemplates.Find(Function(t) t.Name = currExport.Template))
-        Form8.GetImage(locExportImage)
+        Form8.SetTemplate(myTemplates.Find(Function(t) t.Name = currExport.Template))
+        Form8.SetImage(locExportImage)
         Form8.Reload()
         Form8.ShowDialog(Me)
 

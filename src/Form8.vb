@@ -1,6 +1,3 @@
-Imports System.Drawing.Bitmap
-Imports System.Runtime.InteropServices
-
 Public Class Form8
 
     Dim template As gen2Template
@@ -8,16 +5,16 @@ Public Class Form8
     Dim filename As String = ""
     Dim pic_coord As Point
 
-    Friend Sub GetTemplate(tpl As gen2Template)
+    Friend Sub SetTemplate(tpl As gen2Template)
         template = tpl
     End Sub
 
-    Public Sub GetImage(img As Bitmap)
+    Public Sub SetImage(img As Bitmap)
         sent_pic = img
     End Sub
 
     ''' <summary>
-    ''' Call after GetTemplate and GetImage. This resets the cell to (0,0) and drops any loaded
+    ''' Call after SetTemplate and SetImage. This resets the cell to (0,0) and drops any loaded
     ''' sheet.
     ''' </summary>
     Public Sub Reload()
