@@ -263,13 +263,13 @@ Partial Public Class Form7
 
     Private Sub CheckTemplateData()
         Dim state As Boolean = True
-        'check template key brunt
+        'check template key duplicate
         If edited_template = -1 Then
-            Dim brunt As Boolean = False
+            Dim duplicate As Boolean = False
             For Each t In myTemplates
-                If t.Key = txtTemplateKey.Text Then brunt = True
+                If t.Key = txtTemplateKey.Text Then duplicate = True
             Next
-            If brunt Then
+            If duplicate Then
                 txtTemplateKey.ForeColor = Color.Red
                 lblTemplateKey.ForeColor = Color.Red
                 state = False
