@@ -40,26 +40,26 @@ Partial Public Class Form7
 
     Private Sub btnEditResourcesImportPictureNormal_Click(sender As Object, e As EventArgs)
         Dim sender_btn As Button = CType(sender, Button)
-        Dim template_index As Integer = Val(sender_btn.Tag)
+        Dim subpart_index As Integer = Val(sender_btn.Tag)
 
         Dim sub_file_info As New gen2FileInfo
-        Dim add_to_list As Boolean = False
+        Dim already_listed As Boolean = False
 
-        ' add_to_list ends up True when an entry for this subpart already exists, and then no new
+        ' already_listed ends up True when an entry for this subpart already exists, and then no new
         ' entry is added. If several entries match, the last one wins.
         For Each cur_f_info As gen2FileInfo In new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
-            If cur_f_info.SubPart = available_subparts(template_index) Then
+            If cur_f_info.SubPart = available_subparts(subpart_index) Then
                 sub_file_info = cur_f_info
-                add_to_list = True
+                already_listed = True
             End If
         Next
 
-        If Not add_to_list Then
+        If Not already_listed Then
             ' A new entry starts with MaskID -1. The mask list never assigns that value.
             sub_file_info.hasMaskFile = True
             sub_file_info.MaskID = -1
             sub_file_info.Template = myTemplates(lstEditResourceTemplates.SelectedIndex).Key
-            sub_file_info.SubPart = available_subparts(template_index)
+            sub_file_info.SubPart = available_subparts(subpart_index)
             ' For example, template key "T" and subpart "Head" give the name "T_Head". The
             ' destination file names are built from it.
             sub_file_info.Name = sub_file_info.Template & "_" & sub_file_info.SubPart
@@ -71,7 +71,7 @@ Partial Public Class Form7
         ' still run and the image goes onto a control that is never shown.
         Dim picturebox_groupbox As New GroupBox
         For Each ctrl As Control In pnlEditResources.Controls
-            If ctrl.Name = "grpSubpart_" & available_subparts(template_index) Then
+            If ctrl.Name = "grpSubpart_" & available_subparts(subpart_index) Then
                 picturebox_groupbox = ctrl
             End If
         Next
@@ -80,11 +80,11 @@ Partial Public Class Form7
         Dim target_btn As New Button
 
         For Each subctrl As Control In picturebox_groupbox.Controls
-            If subctrl.Name = "picPicNormal_" & available_subparts(template_index) Then
+            If subctrl.Name = "picPicNormal_" & available_subparts(subpart_index) Then
                 target_pic = subctrl
 
             End If
-            If subctrl.Name = "btnPicNormalRemove_" & available_subparts(template_index) Then
+            If subctrl.Name = "btnPicNormalRemove_" & available_subparts(subpart_index) Then
                 target_btn = subctrl
 
             End If
@@ -100,7 +100,7 @@ Partial Public Class Form7
             .ReadOnlyChecked = False
             .ShowHelp = False
             .ShowReadOnly = False
-            .Title = "Select the picture file for subpart " & available_subparts(template_index)
+            .Title = "Select the picture file for subpart " & available_subparts(subpart_index)
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim src_image As Image = GetImageFromStream(.FileName)
                 Dim image_Width As Integer = src_image.Width
@@ -140,23 +140,23 @@ Partial Public Class Form7
 
     Private Sub btnEditResourcesImportPictureMask_Click(sender As Object, e As EventArgs)
         Dim sender_btn As Button = CType(sender, Button)
-        Dim template_index As Integer = Val(sender_btn.Tag)
+        Dim subpart_index As Integer = Val(sender_btn.Tag)
 
         Dim sub_file_info As New gen2FileInfo
-        Dim add_to_list As Boolean = False
+        Dim already_listed As Boolean = False
 
         For Each cur_f_info As gen2FileInfo In new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
-            If cur_f_info.SubPart = available_subparts(template_index) Then
+            If cur_f_info.SubPart = available_subparts(subpart_index) Then
                 sub_file_info = cur_f_info
-                add_to_list = True
+                already_listed = True
             End If
         Next
 
-        If Not add_to_list Then
+        If Not already_listed Then
             sub_file_info.hasMaskFile = True
             sub_file_info.MaskID = -1
             sub_file_info.Template = myTemplates(lstEditResourceTemplates.SelectedIndex).Key
-            sub_file_info.SubPart = available_subparts(template_index)
+            sub_file_info.SubPart = available_subparts(subpart_index)
             sub_file_info.Name = sub_file_info.Template & "_" & sub_file_info.SubPart
             new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex).Add(sub_file_info)
         End If
@@ -164,7 +164,7 @@ Partial Public Class Form7
 
         Dim picturebox_groupbox As New GroupBox
         For Each ctrl As Control In pnlEditResources.Controls
-            If ctrl.Name = "grpSubpart_" & available_subparts(template_index) Then
+            If ctrl.Name = "grpSubpart_" & available_subparts(subpart_index) Then
                 picturebox_groupbox = ctrl
             End If
         Next
@@ -173,11 +173,11 @@ Partial Public Class Form7
         Dim target_btn As New Button
 
         For Each subctrl As Control In picturebox_groupbox.Controls
-            If subctrl.Name = "picPicMask_" & available_subparts(template_index) Then
+            If subctrl.Name = "picPicMask_" & available_subparts(subpart_index) Then
                 target_pic = subctrl
 
             End If
-            If subctrl.Name = "btnPicMaskRemove_" & available_subparts(template_index) Then
+            If subctrl.Name = "btnPicMaskRemove_" & available_subparts(subpart_index) Then
                 target_btn = subctrl
 
             End If
@@ -193,7 +193,7 @@ Partial Public Class Form7
             .ReadOnlyChecked = False
             .ShowHelp = False
             .ShowReadOnly = False
-            .Title = "Select the mask file for subpart " & available_subparts(template_index)
+            .Title = "Select the mask file for subpart " & available_subparts(subpart_index)
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim src_image As Image = GetImageFromStream(.FileName)
                 Dim image_Width As Integer = src_image.Width
@@ -225,18 +225,18 @@ Partial Public Class Form7
 
     Private Sub btnEditResourcesRemovePictureNormal_Click(sender As Object, e As EventArgs)
         Dim sender_btn As Button = CType(sender, Button)
-        Dim template_index As Integer = Val(sender_btn.Tag)
+        Dim subpart_index As Integer = Val(sender_btn.Tag)
 
         Dim sub_file_info As New gen2FileInfo
         For Each fileinfo In new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
-            If fileinfo.SubPart = available_subparts(template_index) Then
+            If fileinfo.SubPart = available_subparts(subpart_index) Then
                 sub_file_info = fileinfo
             End If
         Next
 
         Dim picturebox_groupbox As New GroupBox
         For Each ctrl As Control In pnlEditResources.Controls
-            If ctrl.Name = "grpSubpart_" & available_subparts(template_index) Then
+            If ctrl.Name = "grpSubpart_" & available_subparts(subpart_index) Then
                 picturebox_groupbox = ctrl
 
             End If
@@ -244,7 +244,7 @@ Partial Public Class Form7
 
         Dim target_pic As New PictureBox
         For Each subctrl As Control In picturebox_groupbox.Controls
-            If subctrl.Name = "picPicNormal_" & available_subparts(template_index) Then
+            If subctrl.Name = "picPicNormal_" & available_subparts(subpart_index) Then
                 target_pic = subctrl
             End If
         Next
@@ -275,18 +275,18 @@ Partial Public Class Form7
 
     Private Sub btnEditResourcesRemovePictureMask_Click(sender As Object, e As EventArgs)
         Dim sender_btn As Button = CType(sender, Button)
-        Dim template_index As Integer = Val(sender_btn.Tag)
+        Dim subpart_index As Integer = Val(sender_btn.Tag)
 
         Dim sub_file_info As New gen2FileInfo
         For Each fileinfo In new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
-            If fileinfo.SubPart = available_subparts(template_index) Then
+            If fileinfo.SubPart = available_subparts(subpart_index) Then
                 sub_file_info = fileinfo
             End If
         Next
 
         Dim picturebox_groupbox As New GroupBox
         For Each ctrl As Control In pnlEditResources.Controls
-            If ctrl.Name = "grpSubpart_" & available_subparts(template_index) Then
+            If ctrl.Name = "grpSubpart_" & available_subparts(subpart_index) Then
                 picturebox_groupbox = ctrl
 
             End If
@@ -294,7 +294,7 @@ Partial Public Class Form7
 
         Dim target_pic As New PictureBox
         For Each subctrl As Control In picturebox_groupbox.Controls
-            If subctrl.Name = "picPicMask_" & available_subparts(template_index) Then
+            If subctrl.Name = "picPicMask_" & available_subparts(subpart_index) Then
                 target_pic = subctrl
 
             End If
