@@ -16,22 +16,22 @@ Partial Public Class Form7
         Dim sender_lsv As ListView = CType(sender, ListView)
         ' The list's Tag has the form "subpartIndex_slot". Val gives 0 for a non-numeric part.
         Dim tag_parts() As String = Split(sender_lsv.Tag.ToString, "_")
-        Dim mask_index As Integer = Val(tag_parts(0))
+        Dim subpart_index As Integer = Val(tag_parts(0))
         ' This is the file's slot number (from 1) among its subpart's files; the entry sits at
         ' file_index in the template's whole file list.
-        Dim mask_files_index As Integer = Val(tag_parts(1))
+        Dim file_slot As Integer = Val(tag_parts(1))
         Dim mask_file_list As List(Of gen2FileInfo) = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
-        Dim file_index As Integer = GetEditResourceFileIndex(mask_index, mask_files_index)
+        Dim file_index As Integer = GetEditResourceFileIndex(subpart_index, file_slot)
 
         If sender_lsv.SelectedIndices.Count > 0 Then
             ' Item 0 ("None") sets MaskID -1, item n sets MaskID n - 1, so item 3 gives MaskID 2.
             If sender_lsv.SelectedIndices(0) > -1 Then
-                Dim after_mask_files_index_fileinfo As gen2FileInfo = mask_file_list(file_index)
-                after_mask_files_index_fileinfo.MaskID = sender_lsv.SelectedIndices(0) - 1
+                Dim edited_fileinfo As gen2FileInfo = mask_file_list(file_index)
+                edited_fileinfo.MaskID = sender_lsv.SelectedIndices(0) - 1
                 ' Inserting the edited entry before the old one pushes the old one to
                 ' file_index + 1, where it is removed. This replaces the entry in place whether
                 ' gen2FileInfo is copied by value or shared by reference.
-                mask_file_list.Insert(file_index, after_mask_files_index_fileinfo)
+                mask_file_list.Insert(file_index, edited_fileinfo)
                 mask_file_list.RemoveAt(file_index + 1)
             End If
             new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex) = mask_file_list
