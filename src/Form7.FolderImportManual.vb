@@ -102,27 +102,27 @@ Partial Public Class Form7
                     ' segment 1 is the subpart. Segment 2 ends the resource name. Segment 3 is
                     ' optional: "c" for a colour mask, otherwise a variant whose last character is
                     ' kept. Segment 4 is an optional mask number.
-                    Dim registry As String() = Split(Path.GetFileNameWithoutExtension(tempfile), "_")
+                    Dim segments As String() = Split(Path.GetFileNameWithoutExtension(tempfile), "_")
                     '   - verifier que le nom du fichier correspond au schema : CAT_RES_TPLKEY_SUBPART_MASKID.png
-                    If Not registry.Count < 3 Then
+                    If Not segments.Count < 3 Then
 
                         ' Takes the gender folder: "SV\Male\" gives "Male".
                         Dim resCategory As String = Split(elt, "\")(1)
-                        Dim part() As String = GetPartName(registry(1))
+                        Dim part() As String = GetPartName(segments(1))
                         ' GetPartName must return a part (its entries stay Nothing for an unknown
                         ' subpart), or the file is skipped. Entry 0 becomes res.Part, and entry 1
                         ' goes into the name and the key. A file whose segment 0 is neither "icon"
                         ' nor a template key is skipped too.
-                        If Not part.Count < 2 And part(0) IsNot Nothing And IsIconOrTemplateKey(registry(0)) Then
+                        If Not part.Count < 2 And part(0) IsNot Nothing And IsIconOrTemplateKey(segments(0)) Then
                             '*        Recuperation de la ressource
                             '   - creation de l'index de ressource
                             Dim resKey As String = ""
                             ' The set name "Generator" is replaced by the fixed prefix, so keys
                             ' line up with those built at 82.
                             If txtImportDirName.Text = "Generator" Then
-                                resKey = resCategory & "_" & "Kadokawa" & "_" & part(1) & "_" & registry(2)
+                                resKey = resCategory & "_" & "Kadokawa" & "_" & part(1) & "_" & segments(2)
                             Else
-                                resKey = resCategory & "_" & txtImportDirName.Text & "_" & part(1) & "_" & registry(2)
+                                resKey = resCategory & "_" & txtImportDirName.Text & "_" & part(1) & "_" & segments(2)
                             End If
 
                             '   - recuperation de la ressource
@@ -145,9 +145,9 @@ Partial Public Class Form7
                                 res.hasIcon = False
                                 res.Part = part(0)
                                 If txtImportDirName.Text = "Generator" Then
-                                    res.Name = "Kadokawa" & "_" & part(1) & "_" & registry(2)
+                                    res.Name = "Kadokawa" & "_" & part(1) & "_" & segments(2)
                                 Else
-                                    res.Name = txtImportDirName.Text & "_" & part(1) & "_" & registry(2)
+                                    res.Name = txtImportDirName.Text & "_" & part(1) & "_" & segments(2)
                                 End If
 
                                 res.Credits = txtImportDirCredits.Text
@@ -171,7 +171,7 @@ Partial Public Class Form7
                             '*        Impossible de trouver des infos dans le fichier image, on n'impose pas le mask color à la mesure
                             Dim fileInfo As New gen2FileInfo
                             Dim destFile As String = ""
-                            If registry(0) = "icon" Then
+                            If segments(0) = "icon" Then
                                 ' Copier le fichier icone
                                 res.hasIcon = True
                                 destFile = res.Category & "_" & res.Name & "_" & "icon"
@@ -180,22 +180,22 @@ Partial Public Class Form7
                                 File.Copy(tempfile, appPath & destFile & ".png", True)
                                 new_copied_files.Add(appPath & destFile & ".png")
                             Else
-                                fileInfo.Template = registry(0)
-                                fileInfo.SubPart = registry(1)
+                                fileInfo.Template = segments(0)
+                                fileInfo.SubPart = segments(1)
                                 ' Trouver l'indice du template
                                 Dim tplCpt As Integer = -1
                                 ' The last template with a matching key wins. The key exists in
                                 ' myTemplates (checked above), so tplCpt is set for the
                                 ' Files(tplCpt) calls below.
                                 For cpt As Integer = 1 To myTemplates.Count
-                                    If myTemplates(cpt - 1).Key = registry(0) Then
+                                    If myTemplates(cpt - 1).Key = segments(0) Then
                                         tplCpt = cpt - 1
                                     End If
                                 Next
                                 ' After the check above, this means exactly three segments. That
                                 ' is the plain picture, flagged hasMaskFile and saved as
                                 ' "<Category>_<Name>_<Template>_<Subpart>.png".
-                                If registry.Count <= 3 Then
+                                If segments.Count <= 3 Then
                                     ' Creer l'objet fileInfo
                                     fileInfo.hasMaskFile = True
                                     destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart
@@ -210,7 +210,7 @@ Partial Public Class Form7
                                 Else
                                     ' A colour mask adds its colours to res.MaskColors and is
                                     ' copied with a "_c" suffix. No file info is recorded for it.
-                                    If registry(3) = "c" Then
+                                    If segments(3) = "c" Then
                                         ' Cas du mask color
                                         destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart
                                         '*        Recuperer toutes les couleurs de masque de la picture
@@ -223,14 +223,14 @@ Partial Public Class Form7
                                         File.Copy(tempfile, appPath & destFile & "_c.png", True)
                                         new_copied_files.Add(appPath & destFile & "_c.png")
 
-                                    ElseIf registry.Count = 5 Then
+                                    ElseIf segments.Count = 5 Then
                                         ' Ajouter la couleur du masque
-                                        Dim maskID As Integer = CInt(Val(Strings.Right(registry(4), 3))) - 1
+                                        Dim maskID As Integer = CInt(Val(Strings.Right(segments(4), 3))) - 1
                                         fileInfo.hasMaskFile = False
                                         fileInfo.MaskID = maskID
                                         ' Only the last character of segment 3 is kept, so "ab"
                                         ' and "b" map to the same file name.
-                                        destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(registry(3), 1)
+                                        destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(segments(3), 1)
                                         If Not res.MaskColors.Contains(maskID) Then
                                             res.MaskColors.Add(maskID)
                                         End If
@@ -239,7 +239,7 @@ Partial Public Class Form7
                                         new_copied_files.Add(appPath & destFile & ".png")
 
                                         '   - ajouter le gen2fileinfo a la liste des fichiers du template
-                                        fileInfo.Name = fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(registry(3), 1)
+                                        fileInfo.Name = fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(segments(3), 1)
                                         res.Files(tplCpt).Add(fileInfo)
                                     Else
                                         ' Ajouter la couleur du masque
@@ -248,13 +248,13 @@ Partial Public Class Form7
                                         ' five. The picture is stored with MaskID -1, and
                                         ' MaskColors is left unchanged.
                                         fileInfo.MaskID = -1
-                                        destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(registry(3), 1)
+                                        destFile = res.Category & "_" & res.Name & "_" & fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(segments(3), 1)
 
                                         ' Copier le fichier en le renommant
                                         File.Copy(tempfile, appPath & destFile & ".png", True)
                                         new_copied_files.Add(appPath & destFile & ".png")
                                         '   - ajouter le gen2fileinfo a la liste des fichiers du template
-                                        fileInfo.Name = fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(registry(3), 1)
+                                        fileInfo.Name = fileInfo.Template & "_" & fileInfo.SubPart & "_" & Strings.Right(segments(3), 1)
                                         res.Files(tplCpt).Add(fileInfo)
                                     End If
                                 End If
