@@ -18,7 +18,7 @@ Partial Public Class Form7
 
         Dim tempNewResources As New List(Of gen2Resource)
         ' List(Of T) is a reference type, so tempResource is myResources itself. The write-back at
-        ' 245 edits the library in place, not a copy.
+        ' the end of each file edits the library in place, not a copy.
         Dim tempResource As List(Of gen2Resource) = myResources
 
         Dim catList As New List(Of String)
@@ -56,14 +56,14 @@ Partial Public Class Form7
             Dim key As String = res.Category & "_"
             Dim resname As String() = Split(res.Name, "_")
             If resname.Count = 2 Then
-                ' A name with exactly one underscore gets the same fixed prefix used at 122. For
+                ' A name with exactly one underscore gets the same fixed prefix used for resKey. For
                 ' example, "Hair_p01" in category "Male" gives "Male_<prefix>_Hair_p01".
                 key &= "Kadokawa" & "_" & resname(0) & "_" & resname(1)
             Else
                 key &= res.Name
             End If
             ' The item is the resource's position in myResources, because Count equals the loop
-            ' position at each Add. The key must be built the same way as resKey at 122/124, or an
+            ' position at each Add. The key must be built the same way as resKey below, or an
             ' imported file creates a second resource instead of updating this one. Collection
             ' keys ignore case, and a repeated key makes Add throw ArgumentException.
             OldResources.Add(OldResources.Count.ToString, key)
@@ -118,7 +118,7 @@ Partial Public Class Form7
                             '   - creation de l'index de ressource
                             Dim resKey As String = ""
                             ' The set name "Generator" is replaced by the fixed prefix, so keys
-                            ' line up with those built at 82.
+                            ' line up with those built from the library above.
                             If txtImportDirName.Text = "Generator" Then
                                 resKey = resCategory & "_" & "Kadokawa" & "_" & part(1) & "_" & segments(2)
                             Else
@@ -162,7 +162,7 @@ Partial Public Class Form7
                                 Next
 
                                 ' The stored index equals the position res takes when it is
-                                ' appended at 240. NewResources and tempNewResources must only
+                                ' appended below. NewResources and tempNewResources must only
                                 ' grow together.
                                 NewResources.Add(NewResources.Count.ToString, resKey)
                                 isCopy = False
@@ -352,7 +352,7 @@ Partial Public Class Form7
 
         btnBack.Enabled = True
         btnNext.Text = "Next >>"
-        ' This runs after the readiness check at 320, so Next always ends disabled here. A later
+        ' This runs after the readiness check above, so Next always ends disabled here. A later
         ' edit that reruns the check enables it.
         btnNext.Enabled = False
     End Sub
