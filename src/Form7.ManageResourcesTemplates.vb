@@ -164,12 +164,11 @@ Partial Public Class Form7
             For n As Integer = selectedEntries.Count - 1 To 0 Step -1
                 Dim item As Integer = selectedEntries(n)
                 Dim resource As gen2Resource = myResources(resource_list_id(item))
-                Dim templateCount As Integer = myTemplates.Count
 
                 ' Files holds one collection per template, so it needs at least myTemplates.Count
                 ' entries. Each file's path is queued for deletion, plus its _c.png mask when it
                 ' has one, then the resource's icon when it has one.
-                For i As Integer = 1 To templateCount
+                For i As Integer = 1 To myTemplates.Count
                     For Each file As gen2FileInfo In resource.Files(i - 1)
                         Dim fileToRemove As String
                         fileToRemove = My.Application.Info.DirectoryPath & "\Resources\" & resource.Category & "_" & resource.Name & "_" & file.Name

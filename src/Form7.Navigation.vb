@@ -117,8 +117,7 @@ Partial Public Class Form7
                 ' Each resource keeps one file list per template, by template index. The template
                 ' just added at the end needs a matching empty list at the end of every resource's
                 ' Files.
-                Dim cpt_files As Integer = myResources.Count
-                For i As Integer = cpt_files To 1 Step -1
+                For i As Integer = myResources.Count To 1 Step -1
                     Dim tempFile As gen2Resource = myResources.Item(i - 1)
                     ' Grows Files by one slot. For example, 3 lists become 4, and the new last
                     ' index equals the new template's index.

@@ -14,8 +14,7 @@ Partial Public Class Form7
         ' A category must be selected here, since Item(-1) would throw.
         Dim cat As gen2Category = myCategories.Item(lstTemplateCategories.SelectedIndex)
         lstTemplateParts.BeginUpdate()
-        Dim imax As Integer = lstTemplateParts.Items.Count
-        For i As Integer = 1 To imax
+        For i As Integer = 1 To lstTemplateParts.Items.Count
             lstTemplateParts.SetItemChecked(i - 1, cat.Parts.Contains(i - 1))
         Next
         lstTemplateParts.EndUpdate()
@@ -619,11 +618,10 @@ Partial Public Class Form7
             If lstColorsGradients.SelectedIndices(0) > -1 Then
 
                 Dim index As Integer = lstColorsGradients.SelectedIndices(0)
-                Dim imax As Integer = lstColorsGradients.SelectedIndices.Count
                 ' Removes from the last selected entry back to the first, so each removal cannot
                 ' shift an index still to be removed. Example with {1, 3}: removing 3 then 1 hits
                 ' both, while forward order would remove 1 and then the old 4.
-                For i As Integer = imax To 1 Step -1
+                For i As Integer = lstColorsGradients.SelectedIndices.Count To 1 Step -1
                     myColors.RemoveAt(lstColorsGradients.SelectedIndices(i - 1))
                 Next
                 ' Removal has to come first, because UpdateGradients clears the list and its
@@ -931,8 +929,7 @@ Partial Public Class Form7
             ' validation and write-back as the stored name is loaded into the box.
             lstManageParts.Tag = "Update"
             txtManageCategoryName.Text = myCategories.Item(index).Name
-            Dim imax As Integer = lstManageParts.Items.Count
-            For i As Integer = 1 To imax
+            For i As Integer = 1 To lstManageParts.Items.Count
                 lstManageParts.SetItemChecked(i - 1, myCategories.Item(index).Parts.Contains(i - 1))
             Next
             lstManageParts.Tag = ""
