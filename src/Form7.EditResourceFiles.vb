@@ -304,7 +304,6 @@ Partial Public Class Form7
         Dim fid As Integer = Val(s(1)) + 1
         Dim width As Integer = myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Width
         Dim height As Integer = myTemplates(lstEditResourceTemplates.SelectedIndex).Dimension.Height
-        Dim mfi As List(Of gen2FileInfo) = new_manual_ressource.Files(lstEditResourceTemplates.SelectedIndex)
 
         Dim fi As New gen2FileInfo
         fi.hasMaskFile = False
