@@ -512,7 +512,7 @@ Partial Public Class Form7
                 ' block is read at its package index k and stored at the translated local
                 ' template index.
                 For i As Integer = 1 To indextranslationtable.Count
-                    Dim k As Integer = CInt(chkImportRXGETemplates.CheckedIndices(i - 1))
+                    Dim k As Integer = chkImportRXGETemplates.CheckedIndices(i - 1)
                     newressource.Files(indextranslationtable(i - 1)) = New List(Of gen2FileInfo)
                     For z As Integer = 1 To buffer.Files(k).Count
                         With buffer
