@@ -355,19 +355,19 @@ Partial Public Class Form7
                                 For Each ctrl In tempFileGroupBox.Controls
                                     If ctrl.name = "lsvMask_" & available_subparts(SubPart_ID) & "_" & i2.ToString Then tempMaskListView = ctrl
                                 Next
-                                Dim tempMaskCombo As Integer = -1
+                                Dim tempMaskID As Integer = -1
                                 ' The first list row stands for no mask, so rows shift down by
                                 ' one. Row 0 gives -1, row 3 gives 2.
-                                If tempMaskListView.SelectedIndices.Count > 0 Then tempMaskCombo = tempMaskListView.SelectedIndices(0) - 1
+                                If tempMaskListView.SelectedIndices.Count > 0 Then tempMaskID = tempMaskListView.SelectedIndices(0) - 1
 
                                 tempFileInfo.hasMaskFile = False
-                                tempFileInfo.MaskID = tempMaskCombo
+                                tempFileInfo.MaskID = tempMaskID
                                 tempFileInfo.Template = myTemplates(selected_templates(cpt_add_template)).Key
                                 tempFileInfo.SubPart = available_subparts(i1 - 1)
                                 tempFileInfo.Name = tempFileInfo.Template & "_" & tempFileInfo.SubPart & "_" & (new_manual_ressource.Files(selected_templates(cpt_add_template)).Count + 1).ToString
 
                                 ' -1 (no mask) is not recorded as a mask colour here.
-                                If Not new_manual_ressource.MaskColors.Contains(tempMaskCombo) And tempMaskCombo > -1 Then new_manual_ressource.MaskColors.Add(tempMaskCombo)
+                                If Not new_manual_ressource.MaskColors.Contains(tempMaskID) And tempMaskID > -1 Then new_manual_ressource.MaskColors.Add(tempMaskID)
                                 new_manual_ressource.Files(selected_templates(cpt_add_template)).Add(tempFileInfo)
 
                                 cpt += 1
