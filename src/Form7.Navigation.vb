@@ -118,14 +118,14 @@ Partial Public Class Form7
                 ' just added at the end needs a matching empty list at the end of every resource's
                 ' Files.
                 For i As Integer = myResources.Count To 1 Step -1
-                    Dim tempFile As gen2Resource = myResources.Item(i - 1)
+                    Dim tempResource As gen2Resource = myResources.Item(i - 1)
                     ' Grows Files by one slot. For example, 3 lists become 4, and the new last
                     ' index equals the new template's index.
-                    ReDim Preserve tempFile.Files(0 To tempFile.Files.Count)
-                    tempFile.Files(tempFile.Files.Count - 1) = New List(Of gen2FileInfo)
+                    ReDim Preserve tempResource.Files(0 To tempResource.Files.Count)
+                    tempResource.Files(tempResource.Files.Count - 1) = New List(Of gen2FileInfo)
                     ' The changed copy is written back by inserting it at i-1 and removing the old
                     ' entry, which is now at i.
-                    myResources.Insert(i - 1, tempFile)
+                    myResources.Insert(i - 1, tempResource)
                     myResources.RemoveAt(i)
                 Next
 
