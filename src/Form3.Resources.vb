@@ -81,7 +81,8 @@ Partial Public Class Form3
             ' be selected again afterwards.
             Dim tIndex As Integer = dataResources.SelectedRows(0).Index
             UpdateResourceList()
-
+            ' The rebuilt grid selects its first row itself: cleared, the edited row is the only one.
+            dataResources.ClearSelection()
             dataResources.Rows(tIndex).Selected = True
 
         End If
@@ -144,7 +145,8 @@ Partial Public Class Form3
 
         myResources.Add(tResource)
         UpdateResourceList()
-        ' The new resource is the last row of the grid.
+        ' The new resource is the last row of the grid, and the only one selected.
+        dataResources.ClearSelection()
         dataResources.Rows(dataResources.Rows.Count - 1).Selected = True
     End Sub
     Private Sub btnDuplicateCategory_Click(sender As Object, e As EventArgs) Handles btnDuplicateCategory.Click

@@ -247,6 +247,14 @@ Public Class Form6
     End Sub
 
     Public Sub NewCharacter()
+        ' The selected part shows the emptied character as picking "none" does: no colour slot
+        ' and no gradient to pick. "none" is selected before the ReDim, as the lstElements
+        ' handler writes to the entry of the part still listed.
+        If lstParts.SelectedIndex > -1 Then lstElements.Items(0).Selected = True
+        lstColors.Items.Clear()
+        lstGradients.Enabled = False
+        btnAddCustomColor.Enabled = False
+        btnRemoveColor.Enabled = False
         ' With no category selected, chara_data is left as it is and only the preview is redrawn.
         If lstCategory.SelectedIndex > -1 Then
 

@@ -37,6 +37,21 @@ Public Class MainWindowTests
                    w.lstColors.SelectedIndex = -1
                    w.lstColors.SelectedIndex = 0
                    Assert.Equal(2, chara_data(0).Colors(0))
+
+                   ' A new character shows the part emptied: "none", no colour slot, no gradient; so
+                   ' it does after a reload of the mode's data, which leaves the lists as they were.
+                   For Each reload In {False, True}
+                       If reload Then
+                           PickBody(w)
+                           w.mnuModeMV.PerformClick()
+                       End If
+                       w.mnuNewCharacter.PerformClick()
+                       Assert.True(w.lstElements.Items(0).Selected)
+                       Assert.Equal(0, w.lstColors.Items.Count)
+                       Assert.False(w.lstGradients.Enabled)
+                       w.lstGradients.Items(1).Selected = True
+                       Assert.Empty(chara_data(0).Colors)
+                   Next
                End Sub)
     End Sub
 

@@ -357,6 +357,24 @@ Public Class ManageAssetsTests
     End Sub
 
     <Fact>
+    Public Sub AnAddedOrUpdatedResourceIsRemoved()
+        Ui.Run(Sub()
+                   Dim w = Advanced()
+                   Manage(w, Sub(m)
+                                 m.TabControl1.SelectedTab = m.TabPage4
+                                 For Each updated In {False, True}
+                                     m.btnAddResource.PerformClick()
+                                     If updated Then m.btnUpdateResource.PerformClick()
+                                     Ui.Answer(DialogResult.Yes)
+                                     m.btnRemoveResource.PerformClick()
+                                     Assert.Equal({0}, m.dataResources.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray())
+                                 Next
+                             End Sub)
+                   Assert.Equal(4, myResources.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ResourcesLoseMasksAndFilesAreRenamedAndRemoved()
         Ui.Run(Sub()
                    Dim w = Advanced()
